@@ -1,0 +1,7 @@
+''' <summary>
+''' A Field that also holds a defText string.
+''' </summary>
+Public Class textField
+    Inherits Field
+    Public defText As String
+End Class
