@@ -169,4 +169,61 @@ NotDynamicError:
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         cmdYes.Checked = True
     End Sub
+
+    Private Sub fieldList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        selectedIndex = fieldList.SelectedIndex
+        selectedItem = fieldList.SelectedItem
+        If selectedIndex < 0 Then Exit Sub
+        If Globals.ThisAddIn.docArray(selectedIndex).oblig Then
+            cmdYes.Checked = True
+        Else
+            cmdNo.Checked = True
+        End If
+        ' Selects the field's content control, so the author sees which one it is.
+        Dim cCtrl As ContentControl = ControlCheck.getControl(Globals.ThisAddIn.docArray(selectedIndex).id)
+        If cCtrl IsNot Nothing Then cCtrl.Range.Select()
+    End Sub
+
+    Private Sub editCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If fieldList.SelectedIndex < 0 Then Exit Sub
+        Dim item As Field = Globals.ThisAddIn.docArray(selectedIndex)
+        Dim editForm As System.Windows.Forms.Form
+        Select Case item.type
+            Case "drop"
+                editForm = New editDropDown(item, selectedIndex)
+            Case "date"
+                editForm = New editDateField(item, selectedIndex)
+            Case Else
+                editForm = New editTextField(item, selectedIndex)
+        End Select
+        editForm.ShowDialog()
+    End Sub
+
+    Private Sub deleteCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If fieldList.SelectedIndex < 0 Then Exit Sub
+        Dim cCtrl As ContentControl = ControlCheck.getControl(Globals.ThisAddIn.docArray(selectedIndex).id)
+        If cCtrl IsNot Nothing Then cCtrl.Delete(True)
+        ' ArrayRemoveItem moves the later fields down; its ReDim does not reach docArray, so the
+        ' slot left over at the end is cut off here.
+        ArrayRemoveItem(Globals.ThisAddIn.docArray, selectedIndex)
+        ReDim Preserve Globals.ThisAddIn.docArray(UBound(Globals.ThisAddIn.docArray) - 1)
+        fieldsDeleted(selectedIndex)
+    End Sub
+
+    Private Sub deleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cCtrl As ContentControl
+        For i = 0 To UBound(Globals.ThisAddIn.docArray) - 1
+            cCtrl = ControlCheck.getControl(Globals.ThisAddIn.docArray(i).id)
+            If cCtrl IsNot Nothing Then cCtrl.Delete(True)
+        Next
+        ReDim Globals.ThisAddIn.docArray(0)
+        fieldsDeleted(0)
+    End Sub
+
+    Private Sub fieldsDeleted(ByVal index As Integer)
+        initFrm(index)
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+    End Sub
 End Class

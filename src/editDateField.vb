@@ -10,6 +10,25 @@ Partial Public Class editDateField
 
     Private Declare Function GetUserDefaultLCID Lib "kernel32" () As Integer
 
+    ''' <summary>
+    ''' Shows the language and format of the field's date control; index is the field's slot in
+    ''' docArray.
+    ''' </summary>
+    Public Sub New(ByVal item As Field, ByVal index As Integer)
+        InitializeComponent()
+        ind = index
+        origName = item.caption
+        txtLedetekst.Text = item.caption
+        cCtrl = ControlCheck.getControl(item.id)
+        initFormats()
+        If cCtrl IsNot Nothing Then
+            ' Tag holds the index of the control's language in the list.
+            cmdDateLanguage.SelectedIndex = CInt(cCtrl.Tag)
+            customDate.Text = cCtrl.DateDisplayFormat
+        End If
+        Me.TopMost = True
+    End Sub
+
     Private Sub initFormats()
         Dim ind As Integer = 0
         Dim thisLang As Integer

@@ -12,6 +12,23 @@ Public Class editDropDown
     Dim ind As Integer
     Dim origName As String
 
+    ''' <summary>
+    ''' Lists the entries of the field's drop-down control; index is the field's slot in docArray.
+    ''' </summary>
+    Public Sub New(ByVal item As Field, ByVal index As Integer)
+        InitializeComponent()
+        ind = index
+        origName = item.caption
+        txtDropTitle.Text = item.caption
+        cCtrl = ControlCheck.getControl(item.id)
+        If cCtrl IsNot Nothing Then
+            For Each entry As Microsoft.Office.Interop.Word.ContentControlListEntry In cCtrl.DropdownListEntries
+                cmbItems.Items.Add(entry.Text)
+            Next
+        End If
+        Me.TopMost = True
+    End Sub
+
     Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         ' Enter triggers Add, so empty text is ignored.
         If itemTxt.Text <> "" Then

@@ -22,6 +22,26 @@ Public Class editTextField
     Private Sub formBlirVist(sender As Object, e As EventArgs) Handles Me.Shown
         txtLedetekst.Focus()
     End Sub
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+        If txtLedetekst.Text = "" Then
+            MsgBox("Please enter a caption!")
+            txtLedetekst.Focus()
+            Exit Sub
+        End If
+        If nameExist(txtLedetekst.Text) Then
+            MsgBox("Field name already exists, please choose a different name!")
+            txtLedetekst.Focus()
+            Exit Sub
+        End If
+        With Globals.ThisAddIn.docArray(arrIndex)
+            .caption = txtLedetekst.Text
+            .lines = cmbLinjer.Text
+            .defaultText = txtDefault.Text
+        End With
+        Dim cCtrl As Microsoft.Office.Interop.Word.ContentControl = ControlCheck.getControl(arrField.id)
+        If cCtrl IsNot Nothing Then cCtrl.Title = txtLedetekst.Text
+        Me.Close()
+    End Sub
     Private Function nameExist(name As String) As Boolean
         For index = 0 To UBound(Globals.ThisAddIn.docArray) - 1
             ' A field whose caption equals the original is skipped, so an unchanged caption never

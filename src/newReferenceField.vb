@@ -40,5 +40,19 @@ Partial Public Class newReferenceField
         selectedItem = fieldList.SelectedItem
     End Sub
 
+    ''' <summary>
+    ''' Puts at the cursor a text control titled with the chosen field's caption; the dialog box then
+    ''' fills it with that field's value as well.
+    ''' </summary>
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        With Globals.ThisAddIn.Application.ActiveWindow.Selection
+            If .ParentContentControl IsNot Nothing Then .MoveRight(WdUnits.wdCharacter, 1)
+            .Range.ContentControls.Add(WdContentControlType.wdContentControlText)
+            .ParentContentControl.Title = selectedItem
+            .MoveRight(WdUnits.wdCharacter, 1)
+        End With
+        Me.Close()
+    End Sub
+
     Private oDoc As Word.Document
 End Class

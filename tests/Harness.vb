@@ -1,0 +1,159 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+Imports Microsoft.Office.Core
+Imports Xunit
+Imports Word = Microsoft.Office.Interop.Word
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Does the host's part for a test as stubs/Host does: the Word stand-in with a blank document, the
+''' add-in and its ribbon, loaded; a ribbon button is pressed through the callbacks Ribbon.xml names.
+''' </summary>
+Friend Class Session
+    Implements IRibbonUI
+
+    Public ReadOnly Word As New Word.Application()
+    Public ReadOnly AddIn As ThisAddIn
+    Public ReadOnly Invalidated As New List(Of String)
+    Private ReadOnly customUI As XElement
+
+    Public Sub New()
+        documentProtectionHandling.passordVar = ""
+        AddIn = New ThisAddIn(Word)
+        Dim ribbon As IRibbonExtensibility = AddIn.CreateRibbonExtensibilityObject()
+        customUI = XElement.Parse(ribbon.GetCustomUI("Microsoft.Word.Document"))
+        Word.Documents.Add()
+        CallByName(ribbon, customUI.@onLoad, CallType.Method, Me)
+    End Sub
+
+    ''' <summary>Calls the callback that Ribbon.xml names in that attribute of the control.</summary>
+    Public Function Callback(ByVal id As String, Optional ByVal attribute As String = "onAction") As Object
+        Dim control As XElement = customUI.Descendants().First(Function(c) c.@id = id)
+        Return CallByName(AddIn.rebb, control.Attribute(attribute).Value, CallType.Method, New RibbonControl(id))
+    End Function
+
+    Public ReadOnly Property Doc As Word.Document
+        Get
+            Return Word.ActiveDocument
+        End Get
+    End Property
+
+    Public ReadOnly Property Buttons As IEnumerable(Of XElement)
+        Get
+            Return customUI.Descendants(customUI.Name.Namespace + "button")
+        End Get
+    End Property
+
+    ''' <summary>The captions of the fields in docArray, the spare slot left out.</summary>
+    Public Function Captions() As String()
+        Assert.Null(AddIn.docArray.Last())
+        Return AddIn.docArray.Take(AddIn.docArray.Length - 1).Select(Function(f) f.caption).ToArray()
+    End Function
+
+    Public Function Control(ByVal title As String) As Word.ContentControl
+        Return Doc.ContentControls.Cast(Of Word.ContentControl)().Single(Function(c) c.Title = title)
+    End Function
+
+    ''' <summary>Saves the blank document as a macro template, as the first new field does.</summary>
+    Public Function SaveAsTemplate() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "docI-" & Guid.NewGuid().ToString("N") & ".dotm")
+        Doc.SaveAs(path, Microsoft.Office.Interop.Word.WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
+        Return path
+    End Function
+
+    Public Sub Invalidate() Implements IRibbonUI.Invalidate
+        Invalidated.Add("*")
+    End Sub
+
+    Public Sub InvalidateControl(ByVal ControlID As String) Implements IRibbonUI.InvalidateControl
+        Invalidated.Add(ControlID)
+    End Sub
+
+    Private Class RibbonControl
+        Implements IRibbonControl
+
+        Public Sub New(ByVal id As String)
+            Me.Id = id
+        End Sub
+
+        Public ReadOnly Property Id As String Implements IRibbonControl.Id
+    End Class
+End Class
+
+''' <summary>
+''' Answers the modal windows that a job opens. ShowDialog and MsgBox each run a message loop of their
+''' own; a timer ticking in it hands each new window to the next step queued for it, and notes the
+''' text of each message box before it answers it (OK unless an answer is queued).
+''' </summary>
+Friend Class Dialogs
+    Implements IDisposable
+
+    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+    Private ReadOnly timer As New Timer With {.Interval = 20}
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private ReadOnly steps As New Queue(Of Action(Of Form))
+    Private ReadOnly answers As New Queue(Of DialogResult)
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Unexpected As New List(Of String)
+
+    Public Sub New()
+        AddHandler timer.Tick, AddressOf look
+        timer.Start()
+    End Sub
+
+    ''' <summary>The next window to open is a T, which the action drives.</summary>
+    Public Sub Expect(Of T As Form)(ByVal action As Action(Of T))
+        steps.Enqueue(Sub(form)
+                          If TypeOf form Is T Then
+                              action(form)
+                          Else
+                              Unexpected.Add(form.GetType().Name & " instead of " & GetType(T).Name)
+                              form.Close()
+                          End If
+                      End Sub)
+    End Sub
+
+    ''' <summary>The next window to open is a file dialog, which takes that path.</summary>
+    Public Sub ChooseFile(ByVal path As String)
+        steps.Enqueue(Sub(form)
+                          Dim fileDialog As Object = form.GetType().GetField("owner", Hidden).GetValue(form)
+                          CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(fileDialog), ComboBox).Text = path
+                          CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(fileDialog), Button).PerformClick()
+                      End Sub)
+    End Sub
+
+    ''' <summary>The next window to open is a file dialog, which is cancelled.</summary>
+    Public Sub CancelFile()
+        steps.Enqueue(Sub(form) form.DialogResult = DialogResult.Cancel)
+    End Sub
+
+    ''' <summary>The next message box is answered so.</summary>
+    Public Sub Answer(ByVal result As DialogResult)
+        answers.Enqueue(result)
+    End Sub
+
+    Private Sub look(ByVal sender As Object, ByVal e As EventArgs)
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not form.Visible OrElse Not seen.Add(form) Then Continue For
+            If form.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(form.GetType().GetField("msgbox_text", Hidden).GetValue(form)))
+                Dim result As DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
+                form.BeginInvoke(Sub() form.DialogResult = result)
+            ElseIf steps.Count > 0 Then
+                Dim stepAction As Action(Of Form) = steps.Dequeue()
+                form.BeginInvoke(Sub() stepAction(form))
+            Else
+                Unexpected.Add(form.GetType().Name)
+                form.BeginInvoke(Sub() form.Close())
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+        Assert.Empty(Unexpected)
+        Assert.Empty(steps)
+    End Sub
+End Class
