@@ -190,13 +190,13 @@ Err_Trap:
             ElseIf bM.type = "drop" Then
                 Dim sArray(), s As String
                 ReDim sArray(0)
-                s = txtDropItems.Text
+                s = String.Join(vbCrLf, txtDropItems.Lines)
 
                 Do While InStr(s, Chr(13))
                     p = InStr(s, Chr(13))
                     sArray(UBound(sArray)) = Microsoft.VisualBasic.Left(s, p - 1)
-                    ' Skips the carriage return and the line feed after it, since a multiline
-                    ' TextBox separates lines with CRLF. For "a" CR LF "b", p is 2, Left gives
+                    ' Skips the carriage return and the line feed after it, since the lines
+                    ' are joined with CRLF. For "a" CR LF "b", p is 2, Left gives
                     ' "a", and Right keeps 4 - 2 - 1 = 1 character, "b".
                     s = Microsoft.VisualBasic.Right(s, s.Length - p - 1)
                     ReDim Preserve sArray(UBound(sArray) + 1)

@@ -181,9 +181,9 @@ itemError:
             cmdNo.Focus()
             cmdNext.Text = "Finish"
         ElseIf tabSelected = wizard.TabPages.Item(4).Name() Then
-            Dim s As String = txtDropItems.Text
+            Dim s As String = String.Join(vbCrLf, txtDropItems.Lines)
             Dim x As Integer
-            ' Splits on CRLF. For "a" CR LF "b", x is 2, Left gives "a" and Right keeps 4 - 2 - 1
+            ' Splits on the CRLF the lines are joined with. For "a" CR LF "b", x is 2, Left gives "a" and Right keeps 4 - 2 - 1
             ' = 1 character, "b".
             Do While InStr(s, vbCr) <> 0
                 x = InStr(s, vbCr)
@@ -309,7 +309,7 @@ itemError:
                         ' A failing entry is skipped instead of stopping the procedure, and this
                         ' handler stays in effect for the rest of the procedure.
                         On Error Resume Next
-                        .ParentContentControl.DropdownListEntries.Add(items(i), items(i), i)
+                        .ParentContentControl.DropdownListEntries.Add(items(i), items(i), i + 1)
                     Next
                     .ParentContentControl.Title = feltet.caption
                     .ParentContentControl.LockContentControl = False

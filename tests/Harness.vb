@@ -58,9 +58,34 @@ Friend Class Session
 
     ''' <summary>Saves the blank document as a macro template, as the first new field does.</summary>
     Public Function SaveAsTemplate() As String
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "docI-" & Guid.NewGuid().ToString("N") & ".dotm")
+        Dim path As String = NewPath()
         Doc.SaveAs(path, Microsoft.Office.Interop.Word.WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
         Return path
+    End Function
+
+    ''' <summary>Adds a text field through the New Field dialog; the document is a template already.</summary>
+    Public Sub AddTextField(ByVal caption As String)
+        Using dialogs As New Dialogs()
+            dialogs.Expect(Of newField)(Sub(form)
+                                            form.txtLedetekst.Text = caption
+                                            form.cmdOK.PerformClick()
+                                        End Sub)
+            Callback("newCmd")
+        End Using
+    End Sub
+
+    ''' <summary>Saves the template through the ribbon's Save button; returns the file.</summary>
+    Public Function SaveTemplate() As String
+        Dim path As String = NewPath()
+        Using dialogs As New Dialogs()
+            dialogs.ChooseFile(path)
+            Callback("saveCmd")
+        End Using
+        Return path
+    End Function
+
+    Public Shared Function NewPath() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "docI-" & Guid.NewGuid().ToString("N") & ".dotm")
     End Function
 
     Public Sub Invalidate() Implements IRibbonUI.Invalidate
@@ -151,8 +176,15 @@ Friend Class Dialogs
         Next
     End Sub
 
+    ''' <summary>
+    ''' The add-in leaves the dialogs it showed undisposed; they are disposed here, since Mono's
+    ''' finalizer fails to dispose a form.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
+        For Each form In seen
+            form.Dispose()
+        Next
         Assert.Empty(Unexpected)
         Assert.Empty(steps)
     End Sub

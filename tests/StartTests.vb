@@ -4,7 +4,7 @@ Public Class StartTests
     <Fact>
     Public Sub HostLoadsTheRibbonAndEveryCallbackIsARibbonMethod()
         Dim session As New Session()
-        Assert.Equal({""}, session.AddIn.docArray.Select(Function(f) "" & If(f Is Nothing, "", "field")))
+        Assert.Equal(New Field() {Nothing}, session.AddIn.docArray)
         For Each button In session.Buttons
             For Each attribute In {"onAction", "getImage", "getEnabled"}
                 Dim name As String = button.Attribute(attribute)?.Value
@@ -12,5 +12,22 @@ Public Class StartTests
             Next
             If button.@getImage <> "" Then Assert.IsType(Of stdole.StdPicture)(session.Callback(button.@id, "getImage"))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub FieldButtonsAreEnabledOnceATemplateHasFieldsAndOpenLoadsThem()
+        Dim session As New Session()
+        Dim fieldButtons As String() = {"editCmd", "previewCmd", "newRef"}
+        Assert.All(fieldButtons, Sub(id) Assert.False(session.Callback(id, "getEnabled")))
+        session.SaveAsTemplate()
+        session.AddTextField("Name")
+        Assert.Subset(New HashSet(Of String)(session.Invalidated), New HashSet(Of String)(fieldButtons))
+        Assert.All(fieldButtons, Sub(id) Assert.True(session.Callback(id, "getEnabled")))
+        Dim path As String = session.SaveTemplate()
+
+        Dim later As New Session()
+        later.Word.Documents.Open(path)
+        Assert.True(later.Callback("openCmd", "getEnabled"))
+        Assert.Equal({"Name"}, later.Captions())
     End Sub
 End Class
