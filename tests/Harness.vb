@@ -118,10 +118,12 @@ Friend Class Dialogs
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
     Private ReadOnly timer As New Timer With {.Interval = 20}
     Private ReadOnly seen As New HashSet(Of Form)
+    Private ReadOnly shown As New Dictionary(Of Form, DateTime)
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private ReadOnly answers As New Queue(Of DialogResult)
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Unexpected As New List(Of String)
+    Private failure As Exception
 
     Public Sub New()
         AddHandler timer.Tick, AddressOf look
@@ -161,14 +163,18 @@ Friend Class Dialogs
 
     Private Sub look(ByVal sender As Object, ByVal e As EventArgs)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not form.Visible OrElse Not seen.Add(form) Then Continue For
+            If Not form.Visible OrElse seen.Contains(form) Then Continue For
+            ' A window closed before the window manager has activated it stays open, so wait for that.
+            If Not shown.ContainsKey(form) Then shown(form) = DateTime.Now
+            If Not CBool(GetType(Form).GetField("is_active", Hidden).GetValue(form)) AndAlso DateTime.Now < shown(form).AddSeconds(3) Then Continue For
+            seen.Add(form)
             If form.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(form.GetType().GetField("msgbox_text", Hidden).GetValue(form)))
                 Dim result As DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
                 form.BeginInvoke(Sub() form.DialogResult = result)
             ElseIf steps.Count > 0 Then
                 Dim stepAction As Action(Of Form) = steps.Dequeue()
-                form.BeginInvoke(Sub() stepAction(form))
+                form.BeginInvoke(Sub() run(stepAction, form))
             Else
                 Unexpected.Add(form.GetType().Name)
                 form.BeginInvoke(Sub() form.Close())
@@ -180,11 +186,22 @@ Friend Class Dialogs
     ''' The add-in leaves the dialogs it showed undisposed; they are disposed here, since Mono's
     ''' finalizer fails to dispose a form.
     ''' </summary>
+    ''' <summary>A step that fails closes its window; the failure is raised when the test ends.</summary>
+    Private Sub run(ByVal stepAction As Action(Of Form), ByVal form As Form)
+        Try
+            stepAction(form)
+        Catch ex As Exception
+            failure = If(failure, ex)
+            form.Close()
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
         For Each form In seen
             form.Dispose()
         Next
+        If failure IsNot Nothing Then Throw New Exception("A dialog step failed", failure)
         Assert.Empty(Unexpected)
         Assert.Empty(steps)
     End Sub
