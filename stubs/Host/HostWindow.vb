@@ -48,11 +48,16 @@ Public Class HostWindow
     ''' <summary>Asks the ribbon again for each button's picture and state, as Office does.</summary>
     Public Overloads Sub Invalidate() Implements IRibbonUI.Invalidate
         For Each id In buttons.Keys
-            InvalidateControl(id)
+            refresh(id)
         Next
     End Sub
 
+    ''' <summary>As in Office, the ribbon asks again once the running callback has returned.</summary>
     Public Sub InvalidateControl(ByVal ControlID As String) Implements IRibbonUI.InvalidateControl
+        BeginInvoke(New Action(Of String)(AddressOf refresh), ControlID)
+    End Sub
+
+    Private Sub refresh(ByVal ControlID As String)
         Dim button As Button = Nothing
         If Not buttons.TryGetValue(ControlID, button) Then Exit Sub
         Dim definition As XElement = button.Tag

@@ -308,7 +308,8 @@ Namespace Microsoft.Office.Interop.Word
                     Dim container = If(controlElement.@frame = "", comp.Designer.Controls, comp.Designer.Controls(controlElement.@frame).Controls)
                     Dim control As Forms.Control = container.Add(controlElement.@ProgID, controlElement.@Name)
                     control.Font.Bold = CBool(controlElement.@bold)
-                    For Each prop In GetType(Forms.Control).GetProperties().Where(Function(p) p.CanWrite)
+                    ' A property that was Nothing has no attribute.
+                    For Each prop In GetType(Forms.Control).GetProperties().Where(Function(p) p.CanWrite AndAlso controlElement.Attribute(p.Name) IsNot Nothing)
                         prop.SetValue(control, System.Convert.ChangeType(controlElement.Attribute(prop.Name).Value, prop.PropertyType, CultureInfo.InvariantCulture))
                     Next
                 Next
