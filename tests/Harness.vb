@@ -119,6 +119,7 @@ Friend Class Dialogs
     Private ReadOnly timer As New Timer With {.Interval = 20}
     Private ReadOnly seen As New HashSet(Of Form)
     Private ReadOnly shown As New Dictionary(Of Form, DateTime)
+    Private ReadOnly handled As New HashSet(Of Form)
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private ReadOnly answers As New Queue(Of DialogResult)
     Public ReadOnly Messages As New List(Of String)
@@ -162,12 +163,16 @@ Friend Class Dialogs
     End Sub
 
     Private Sub look(ByVal sender As Object, ByVal e As EventArgs)
+        ' A window shown again (a file dialog in a loop) is a new step.
+        seen.RemoveWhere(Function(form) Not form.Visible)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not form.Visible OrElse seen.Contains(form) Then Continue For
             ' A window closed before the window manager has activated it stays open, so wait for that.
             If Not shown.ContainsKey(form) Then shown(form) = DateTime.Now
             If Not CBool(GetType(Form).GetField("is_active", Hidden).GetValue(form)) AndAlso DateTime.Now < shown(form).AddSeconds(3) Then Continue For
             seen.Add(form)
+            shown.Remove(form)
+            handled.Add(form)
             If form.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(form.GetType().GetField("msgbox_text", Hidden).GetValue(form)))
                 Dim result As DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
@@ -198,7 +203,7 @@ Friend Class Dialogs
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
-        For Each form In seen
+        For Each form In handled
             form.Dispose()
         Next
         If failure IsNot Nothing Then Throw New Exception("A dialog step failed", failure)
