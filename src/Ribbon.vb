@@ -715,15 +715,15 @@ errExit:
 
     End Sub
     Public Sub updates_Click(ByVal control As IRibbonControl)
-        Dim xmlString As String
+        Dim xmlString, cVersion As String
         Try
             xmlString = getXMLString("http://www.wordforms.example/update.xml")
+            cVersion = getXMLElementFromString("currentVersion", xmlString)
         Catch ex As Exception
             MsgBox("Unable to recieve update information. Please try again later", vbInformation)
             Exit Sub
         End Try
 
-        Dim cVersion As String = getXMLElementFromString("currentVersion", xmlString)
         If cVersion <> "null" Then
             Dim newVers As New Version(cVersion)
 

@@ -166,7 +166,8 @@ Friend Class Dialogs
         ' A window shown again (a file dialog in a loop) is a new step.
         seen.RemoveWhere(Function(form) Not form.Visible)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not form.Visible OrElse seen.Contains(form) Then Continue For
+            ' Only a modal window blocks the job; another (a progress window) is left alone.
+            If Not form.Visible OrElse Not form.Modal OrElse seen.Contains(form) Then Continue For
             ' A window closed before the window manager has activated it stays open, so wait for that.
             If Not shown.ContainsKey(form) Then shown(form) = DateTime.Now
             If Not CBool(GetType(Form).GetField("is_active", Hidden).GetValue(form)) AndAlso DateTime.Now < shown(form).AddSeconds(3) Then Continue For
