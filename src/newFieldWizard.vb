@@ -325,7 +325,7 @@ itemError:
         ' The ribbon buttons re-query their state now that the field list has changed.
         Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
         Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newCmdWizard")
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
         ' Protection is applied again only after the control has been inserted.
         If documentProtectionHandling.documentIsProtected Then documentProtectionHandling.protectDocument()
         Me.Close()

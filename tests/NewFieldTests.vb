@@ -107,6 +107,7 @@ Public Class NewFieldTests
         Dim culture As CultureInfo = CultureInfo.GetCultureInfo(delivery.DateDisplayLocale)
         Assert.Equal(GetLocalAPIS.getFormats(culture.LCID)(1), delivery.DateDisplayFormat)
         Assert.Equal({"text", "drop", "date"}, session.AddIn.docArray.Take(3).Select(Function(f) f.type))
+        Assert.Subset(New HashSet(Of String)(session.Invalidated), New HashSet(Of String)({"editCmd", "previewCmd", "newRef"}))
     End Sub
 
     <Fact>
