@@ -3,41 +3,13 @@ Imports Xunit
 Imports Word = Microsoft.Office.Interop.Word
 
 Public Class EditFieldTests
-    ''' <summary>A template with a mandatory text field Name, a drop-down Colour and a date Due.</summary>
-    Private Shared Function ThreeFields() As Session
-        Dim session As New Session()
-        session.SaveAsTemplate()
-        Using dialogs As New Dialogs()
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Name"
-                                            form.cmdYes.Checked = True
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Colour"
-                                            form.RadioDrop.Checked = True
-                                            form.txtDropItems.Text = "red" & vbCrLf & "green"
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Due"
-                                            form.RadioDate.Checked = True
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-        End Using
-        Return session
-    End Function
-
     Private Shared Function Entries(ByVal control As Word.ContentControl) As String()
         Return control.DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text).ToArray()
     End Function
 
     <Fact>
     Public Sub FieldListShowsSelectsMarksAndReordersFields()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
                                             Assert.Equal({"Name", "Colour", "Due"}, form.fieldList.Items.Cast(Of String)())
@@ -65,7 +37,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub EditTextFieldChangesCaptionLinesAndDefaultText()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Dim id As String = session.AddIn.docArray(0).id
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
@@ -76,20 +48,20 @@ Public Class EditFieldTests
             dialogs.Expect(Of editTextField)(Sub(form)
                                                  Assert.Equal("Name", form.txtLedetekst.Text)
                                                  form.txtLedetekst.Text = "Full name"
-                                                 form.cmbLinjer.Text = "3"
+                                                 form.cmbLinjer.Text = "2"
                                                  form.txtDefault.Text = "N.N."
                                                  form.cmdOK.PerformClick()
                                              End Sub)
             session.Callback("editCmd")
         End Using
         Dim field As Field = session.AddIn.docArray(0)
-        Assert.Equal({"Full name", "3", "N.N.", id}, {field.caption, CStr(field.lines), field.defaultText, field.id})
+        Assert.Equal({"Full name", "2", "N.N.", id}, {field.caption, CStr(field.lines), field.defaultText, field.id})
         Assert.Equal(id, session.Control("Full name").ID)
     End Sub
 
     <Fact>
     Public Sub EditDropDownReplacesTheEntriesAndTheTitle()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
                                             form.fieldList.SelectedIndex = 1
@@ -116,7 +88,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub DoubleClickEditsTheDateFieldsLanguageAndFormat()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Dim english As Integer = Array.IndexOf(GetLocalAPIS.getLocales(), Hex(1033))
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
@@ -141,7 +113,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub EditDialogsRefuseBadInputAndChangeNothing()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
                                             form.fieldList.SelectedIndex = 0
@@ -182,7 +154,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub DeleteRemovesTheFieldAndItsControlAndKeepsTheSpareSlot()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
                                             form.fieldList.SelectedIndex = 1
@@ -202,7 +174,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub FieldsWhoseControlWasDeletedAreDropped()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         session.Control("Colour").Delete(True)
         Using dialogs As New Dialogs()
             dialogs.Expect(Of FieldFrm)(Sub(form)
@@ -222,7 +194,7 @@ Public Class EditFieldTests
 
     <Fact>
     Public Sub NewReferenceInsertsATextControlTitledWithTheField()
-        Dim session As Session = ThreeFields()
+        Dim session As Session = Session.ThreeFields()
         Dim fields As Field() = session.AddIn.docArray.ToArray()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of newReferenceField)(Sub(form)

@@ -63,16 +63,36 @@ Friend Class Session
         Return path
     End Function
 
-    ''' <summary>Adds a text field through the New Field dialog; the document is a template already.</summary>
-    Public Sub AddTextField(ByVal caption As String)
+    ''' <summary>
+    ''' Adds a field through the New Field dialog, a text field unless setup chooses otherwise; the
+    ''' document is a template already.
+    ''' </summary>
+    Public Sub AddField(ByVal caption As String, Optional ByVal setup As Action(Of newField) = Nothing)
         Using dialogs As New Dialogs()
             dialogs.Expect(Of newField)(Sub(form)
                                             form.txtLedetekst.Text = caption
+                                            If setup IsNot Nothing Then setup(form)
                                             form.cmdOK.PerformClick()
                                         End Sub)
             Callback("newCmd")
         End Using
     End Sub
+
+    ''' <summary>A template with a mandatory three-line text field Name, a drop-down Colour and a date Due.</summary>
+    Public Shared Function ThreeFields() As Session
+        Dim session As New Session()
+        session.SaveAsTemplate()
+        session.AddField("Name", Sub(form)
+                                     form.cmbLinjer.SelectedIndex = 2
+                                     form.cmdYes.Checked = True
+                                 End Sub)
+        session.AddField("Colour", Sub(form)
+                                       form.RadioDrop.Checked = True
+                                       form.txtDropItems.Text = "red" & vbCrLf & "green"
+                                   End Sub)
+        session.AddField("Due", Sub(form) form.RadioDate.Checked = True)
+        Return session
+    End Function
 
     ''' <summary>Saves the template through the ribbon's Save button; returns the file.</summary>
     Public Function SaveTemplate() As String

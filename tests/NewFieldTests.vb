@@ -114,7 +114,7 @@ Public Class NewFieldTests
     Public Sub BadInputIsRefusedWithItsMessageAndInsertsNothing()
         Dim session As New Session()
         session.SaveAsTemplate()
-        session.AddTextField("Name")
+        session.AddField("Name")
         Using dialogs As New Dialogs()
             dialogs.Expect(Of newField)(Sub(form)
                                             form.cmdOK.PerformClick()
@@ -158,7 +158,7 @@ Public Class NewFieldTests
         Dim session As New Session()
         session.SaveAsTemplate()
         For Each caption In {"a", "b", "c", "d"}
-            session.AddTextField(caption)
+            session.AddField(caption)
         Next
         Using dialogs As New Dialogs()
             session.Callback("newCmd")

@@ -20,7 +20,7 @@ Public Class StartTests
         Dim fieldButtons As String() = {"editCmd", "previewCmd", "newRef"}
         Assert.All(fieldButtons, Sub(id) Assert.False(session.Callback(id, "getEnabled")))
         session.SaveAsTemplate()
-        session.AddTextField("Name")
+        session.AddField("Name")
         Assert.Subset(New HashSet(Of String)(session.Invalidated), New HashSet(Of String)(fieldButtons))
         Assert.All(fieldButtons, Sub(id) Assert.True(session.Callback(id, "getEnabled")))
         Dim path As String = session.SaveTemplate()

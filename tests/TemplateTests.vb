@@ -8,35 +8,6 @@ Public Class TemplateTests
         Return code.Lines(1, code.CountOfLines).Split({vbCrLf}, StringSplitOptions.None)
     End Function
 
-    ''' <summary>A template with a mandatory three-line text field Notes, a drop-down and a date field.</summary>
-    Private Shared Function OrderTemplate() As Session
-        Dim session As New Session()
-        session.SaveAsTemplate()
-        Using dialogs As New Dialogs()
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Notes"
-                                            form.cmbLinjer.SelectedIndex = 2
-                                            form.cmdYes.Checked = True
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Colour"
-                                            form.RadioDrop.Checked = True
-                                            form.txtDropItems.Text = "red" & vbCrLf & "green"
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-            dialogs.Expect(Of newField)(Sub(form)
-                                            form.txtLedetekst.Text = "Due"
-                                            form.RadioDate.Checked = True
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("newCmd")
-        End Using
-        Return session
-    End Function
-
     Private Shared Sub SetTitleAndHelp(ByVal session As Session, ByVal title As String, ByVal help As String)
         Using dialogs As New Dialogs()
             dialogs.Expect(Of editFormTitle)(Sub(form)
@@ -80,7 +51,7 @@ Public Class TemplateTests
 
     <Fact>
     Public Sub PreviewBuildsTheDialogBoxOnceAndRunsShowBox()
-        Dim session As Session = OrderTemplate()
+        Dim session As Session = Session.ThreeFields()
         SetTitleAndHelp(session, "Order", "Fill in the boxes.")
         session.Callback("previewCmd")
         session.Callback("previewCmd")
@@ -93,7 +64,7 @@ Public Class TemplateTests
                       "tf2 Forms.TextBox.1 102 17.25 False " & ids(2), "label2 Forms.Label.1 90 12 False ",
                       "cmdOK Forms.CommandButton.1 122.25 23 False ", "cmdCancel Forms.CommandButton.1 122.25 23 False ",
                       "helpTextFrame Forms.Frame.1 12 133.25 False ", "txtHelpText Forms.Textbox.1 6 111.25 False "}, layout)
-        Assert.Equal({"Notes:", "docInputDateField", "Fill in the boxes."}, {form.Controls("label0").Caption, form.Controls("tf2").Text, form.Controls("txtHelpText").Text})
+        Assert.Equal({"Name:", "docInputDateField", "Fill in the boxes."}, {form.Controls("label0").Caption, form.Controls("tf2").Text, form.Controls("txtHelpText").Text})
         Assert.True(form.Controls("tf0").MultiLine)
         Assert.Equal({"Public mandatoryStr as String", "Sub Userform_Initialize()", " mainFrm.Height = cmdOK.top + 48", " mainFrm.Width = 394.0",
                       " mainFrm.Caption = ""Order [Unregistered version]""", " mod1.initLists", "On Error Resume Next",
@@ -106,7 +77,7 @@ Public Class TemplateTests
         Assert.Single(session.Doc.VBProject.VBComponents.Cast(Of VBComponent)(), Function(c) c.Name = "mod1")
         Assert.Contains(CodeLines(session, "mod1"), Function(line) line.StartsWith("Public Sub OK_Click()"))
         Dim part As String = session.Doc.CustomXMLParts.SelectByNamespace("docSpace")(1).XML
-        Assert.Contains("<caption>Notes</caption><id>" & ids(0) & "</id><lines>3</lines><type>text</type><oblig>True</oblig>", part)
+        Assert.Contains("<caption>Name</caption><id>" & ids(0) & "</id><lines>3</lines><type>text</type><oblig>True</oblig>", part)
         Assert.Contains("<helpText title=""Help"">Fill in the boxes.</helpText><formTitle>Order</formTitle><mandatoryMessage>Fill all!</mandatoryMessage>", part)
     End Sub
 
@@ -122,7 +93,7 @@ Public Class TemplateTests
 
     <Fact>
     Public Sub SaveWritesDocumentNewAndTheDialogsOkIntoTheTemplate()
-        Dim session As Session = OrderTemplate()
+        Dim session As Session = Session.ThreeFields()
         Dim path As String = session.SaveTemplate()
         Dim saved As Word.Document = New Word.Application().Documents.Open(path)
         Assert.Equal(Word.WdSaveFormat.wdFormatXMLTemplateMacroEnabled, saved.SaveFormat)
@@ -139,7 +110,7 @@ Public Class TemplateTests
         Dim session As New Session()
         session.SaveAsTemplate()
         For Each caption In {"A & B", "<x>", "Plain"}
-            session.AddTextField(caption)
+            session.AddField(caption)
         Next
         SetTitleAndHelp(session, "Order", "Fill in the boxes.")
         Dim fields As String() = session.AddIn.docArray.Take(3).Select(Function(f) f.caption & "|" & f.id).ToArray()
@@ -173,7 +144,7 @@ Public Class TemplateTests
     Public Sub CloseClosesTheTemplateWithoutSaving()
         Dim session As New Session()
         Dim path As String = session.SaveAsTemplate()
-        session.AddTextField("Name")
+        session.AddField("Name")
         session.Callback("closeCmd")
         Assert.Equal(0, session.Word.Documents.Count)
         Assert.Empty(session.Word.Documents.Open(path).ContentControls)
