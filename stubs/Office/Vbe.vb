@@ -11,6 +11,23 @@ Namespace Microsoft.Vbe.Interop
         vbext_ct_Document = 100
     End Enum
 
+    Friend Module Lookup
+        ''' <summary>
+        ''' An item by its name, whatever its case, or by its place counted from first; raises the
+        ''' error when there is none.
+        ''' </summary>
+        Friend Function Find(Of T As Class)(ByVal list As List(Of T), ByVal index As Object, ByVal first As Integer, ByVal name As Func(Of T, String), ByVal absent As COMException) As T
+            Dim found As T = Nothing
+            If TypeOf index Is String Then
+                found = list.Find(Function(item) String.Equals(name(item), index, StringComparison.OrdinalIgnoreCase))
+            ElseIf index >= first AndAlso index < list.Count + first Then
+                found = list(index - first)
+            End If
+            If found Is Nothing Then Throw absent
+            Return found
+        End Function
+    End Module
+
     Public Class VBProject
         Public ReadOnly Property VBComponents As New VBComponents()
     End Class
@@ -30,19 +47,10 @@ Namespace Microsoft.Vbe.Interop
             End Get
         End Property
 
-        ''' <summary>
-        ''' A component by its name or by its place, counted from 1; raises VBA's error 9 when absent.
-        ''' </summary>
+        ''' <summary>A component by its name or by its place, counted from 1; VBA's error 9 when absent.</summary>
         Default Public ReadOnly Property Item(ByVal index As Object) As VBComponent
             Get
-                Dim found As VBComponent = Nothing
-                If TypeOf index Is String Then
-                    found = list.Find(Function(c) String.Equals(c.Name, index, StringComparison.OrdinalIgnoreCase))
-                ElseIf index >= 1 AndAlso index <= list.Count Then
-                    found = list(index - 1)
-                End If
-                If found Is Nothing Then Throw New COMException("Subscript out of range", &H8002000B)
-                Return found
+                Return Find(list, index, 1, Function(c) c.Name, New COMException("Subscript out of range", &H8002000B))
             End Get
         End Property
 
@@ -178,19 +186,10 @@ Namespace Microsoft.Vbe.Interop.Forms
             End Get
         End Property
 
-        ''' <summary>
-        ''' A control by its name, or by its place counted from 0; raises an error when absent.
-        ''' </summary>
+        ''' <summary>A control by its name, or by its place counted from 0; an error when absent.</summary>
         Default Public ReadOnly Property Item(ByVal index As Object) As Control
             Get
-                Dim found As Control = Nothing
-                If TypeOf index Is String Then
-                    found = list.Find(Function(c) String.Equals(c.Name, index, StringComparison.OrdinalIgnoreCase))
-                ElseIf index >= 0 AndAlso index < list.Count Then
-                    found = list(index)
-                End If
-                If found Is Nothing Then Throw New COMException("Could not find the specified object.", &H800A01A8)
-                Return found
+                Return Find(list, index, 0, Function(c) c.Name, New COMException("Could not find the specified object.", &H800A01A8))
             End Get
         End Property
 
