@@ -183,8 +183,8 @@ itemError:
         ElseIf tabSelected = wizard.TabPages.Item(4).Name() Then
             Dim s As String = String.Join(vbCrLf, txtDropItems.Lines)
             Dim x As Integer
-            ' Splits on the CRLF the lines are joined with. For "a" CR LF "b", x is 2, Left gives "a" and Right keeps 4 - 2 - 1
-            ' = 1 character, "b".
+            ' Splits on the CRLF the lines are joined with. For "a" CR LF "b", x is 2, Left gives
+            ' "a" and Right keeps 4 - 2 - 1 = 1 character, "b".
             Do While InStr(s, vbCr) <> 0
                 x = InStr(s, vbCr)
                 items(UBound(items)) = Strings.Left(s, x - 1)
