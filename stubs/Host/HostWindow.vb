@@ -20,6 +20,9 @@ Public Class HostWindow
                                                        .WordWrap = False, .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9)}
 
     Public Shared Sub Main()
+        ' Word shows an exception that escapes a handler of an add-in dialog and lets the user go on;
+        ' with no handler here, Mono closes every window and the process hangs.
+        AddHandler Application.ThreadException, Sub(sender, e) MessageBox.Show(e.Exception.Message, "Word (stand-in)")
         Application.Run(New HostWindow())
     End Sub
 

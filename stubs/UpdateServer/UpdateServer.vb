@@ -21,8 +21,8 @@ Public Module UpdateServer
     End Function
 
     ''' <summary>
-    ''' Answers each request with the file of the folder that the last part of its path names, or
-    ''' with 404, until the listener is stopped.
+    ''' Answers each request on a thread of its own, so that a client that stops reading holds up no
+    ''' other, until the listener is stopped.
     ''' </summary>
     Public Sub Serve(ByVal listener As HttpListener, ByVal folder As String)
         Do While listener.IsListening
@@ -32,7 +32,14 @@ Public Module UpdateServer
             Catch ex As HttpListenerException
                 Exit Do
             End Try
-            Dim file As String = Path.Combine(folder, Path.GetFileName(context.Request.Url.AbsolutePath))
+            Threading.ThreadPool.QueueUserWorkItem(Sub(request) Answer(request, folder), context)
+        Loop
+    End Sub
+
+    ''' <summary>Answers with the file of the folder that the last part of the path names, or with 404.</summary>
+    Private Sub Answer(ByVal context As HttpListenerContext, ByVal folder As String)
+        Dim file As String = Path.Combine(folder, Path.GetFileName(context.Request.Url.AbsolutePath))
+        Try
             If IO.File.Exists(file) Then
                 Dim data As Byte() = IO.File.ReadAllBytes(file)
                 context.Response.ContentLength64 = data.Length
@@ -41,6 +48,9 @@ Public Module UpdateServer
                 context.Response.StatusCode = 404
             End If
             context.Response.Close()
-        Loop
+        Catch ex As IOException
+            ' The client went away: that answer ends, the server goes on.
+            context.Response.Abort()
+        End Try
     End Sub
 End Module
