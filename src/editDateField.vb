@@ -92,7 +92,7 @@ Partial Public Class editDateField
 
         Me.Close()
     End Sub
-    Private Sub formBlirVist(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub formBlirVist(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         txtLedetekst.Focus()
     End Sub
 

@@ -37,7 +37,6 @@ Partial Class editDropDown
         '
         'cmdDone
         '
-        Me.cmdDone.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdDone.Location = New System.Drawing.Point(253, 274)
         Me.cmdDone.Name = "cmdDone"
         Me.cmdDone.Size = New System.Drawing.Size(75, 23)

@@ -127,7 +127,7 @@ RedoInput:
         End If
     End Sub
 
-    Private Sub formBlirVist(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub formBlirVist(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         txtDropTitle.Focus()
     End Sub
 

@@ -60,7 +60,7 @@ Public Class helpText
         txtMandatoryMessage.Text = ""
     End Sub
 
-    Private Sub txtHelpText_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHelpText_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHelpText.Enter
 
         'enter-key
         Me.AcceptButton = Nothing
@@ -68,7 +68,7 @@ Public Class helpText
     End Sub
 
     
-    Private Sub txtHelpText_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHelpText_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHelpText.Leave
 
         Me.AcceptButton = cmdOK
 

@@ -183,6 +183,8 @@ itemError:
         ElseIf tabSelected = wizard.TabPages.Item(4).Name() Then
             Dim s As String = String.Join(vbCrLf, txtDropItems.Lines)
             Dim x As Integer
+            ' Each click parses the text again from an empty list.
+            ReDim items(0)
             ' Splits on the CRLF the lines are joined with. For "a" CR LF "b", x is 2, Left gives
             ' "a" and Right keeps 4 - 2 - 1 = 1 character, "b".
             Do While InStr(s, vbCr) <> 0
@@ -209,9 +211,6 @@ itemError:
             For x2 = 1 To UBound(arr)
                 If x1 = arr(x2) Then
                     MsgBox("Two or more drop down list items with the same name found!")
-                    ' Resetting items makes the next click parse the text again from an empty
-                    ' list.
-                    ReDim items(0)
                     txtDropItems.Focus()
                     Exit Sub
                 End If
@@ -368,6 +367,7 @@ itemError:
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        If documentProtectionHandling.documentIsProtected Then documentProtectionHandling.protectDocument()
         Me.Close()
     End Sub
 

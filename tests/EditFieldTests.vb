@@ -120,7 +120,6 @@ Public Class EditFieldTests
                                             form.editCmd.PerformClick()
                                             form.fieldList.SelectedIndex = 1
                                             form.editCmd.PerformClick()
-                                            form.editCmd.PerformClick()
                                             form.closeCmd.PerformClick()
                                         End Sub)
             dialogs.Expect(Of editTextField)(Sub(form)
@@ -135,21 +134,47 @@ Public Class EditFieldTests
                                                 form.cmdAdd.PerformClick()
                                                 form.cmbItems.SelectedIndex = 0
                                                 form.cmbDelete.PerformClick()
-                                                form.cmdDone.PerformClick()
-                                            End Sub)
-            dialogs.Expect(Of editDropDown)(Sub(form)
-                                                form.txtDropTitle.Text = "Name"
-                                                form.cmdDone.PerformClick()
+                                                form.Close()
                                             End Sub)
             session.Callback("editCmd")
             Assert.Equal({"Please enter a caption!",
                           "Field name already exists, please choose a different name!",
-                          "An item with the same name already exist, please choose a different name!",
-                          "Please add 2 or more drop down list items!",
-                          "Field name already exist, please choose a different name!"}, dialogs.Messages)
+                          "An item with the same name already exist, please choose a different name!"}, dialogs.Messages)
         End Using
         Assert.Equal({"Name", "Colour", "Due"}, session.Captions())
         Assert.Equal({"green", "red"}, Entries(session.Control("Colour")))
+    End Sub
+
+    <Fact>
+    Public Sub EditDropDownStaysOpenWithItsEditsWhileDoneIsRefused()
+        Dim session As Session = Session.ThreeFields()
+        Using dialogs As New Dialogs()
+            dialogs.Expect(Of FieldFrm)(Sub(form)
+                                            form.fieldList.SelectedIndex = 1
+                                            form.editCmd.PerformClick()
+                                            form.closeCmd.PerformClick()
+                                        End Sub)
+            dialogs.Expect(Of editDropDown)(Sub(form)
+                                                form.cmbItems.SelectedIndex = 0
+                                                form.cmbDelete.PerformClick()
+                                                form.cmdDone.PerformClick()
+                                                form.itemTxt.Text = "blue"
+                                                form.cmdAdd.PerformClick()
+                                                form.txtDropTitle.Text = ""
+                                                form.cmdDone.PerformClick()
+                                                form.txtDropTitle.Text = "Name"
+                                                form.cmdDone.PerformClick()
+                                                Assert.Equal(DialogResult.None, form.DialogResult)
+                                                form.txtDropTitle.Text = "Shade"
+                                                form.cmdDone.PerformClick()
+                                            End Sub)
+            session.Callback("editCmd")
+            Assert.Equal({"Please add 2 or more drop down list items!",
+                          "Please enter drop down list title!",
+                          "Field name already exist, please choose a different name!"}, dialogs.Messages)
+        End Using
+        Assert.Equal("Shade", session.AddIn.docArray(1).caption)
+        Assert.Equal({"red", "blue"}, Entries(session.Control("Shade")))
     End Sub
 
     <Fact>

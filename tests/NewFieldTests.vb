@@ -111,6 +111,30 @@ Public Class NewFieldTests
     End Sub
 
     <Fact>
+    Public Sub WizardParsesTheListItemsAfreshOnEachNext()
+        Dim session As New Session()
+        session.SaveAsTemplate()
+        Using dialogs As New Dialogs()
+            dialogs.Expect(Of newFieldWizard)(Sub(form)
+                                                  form.txtLedetekst.Text = "Size"
+                                                  form.cmdNext.PerformClick()
+                                                  form.typeDropdown.PerformClick()
+                                                  form.txtDropItems.Text = "S" & vbCrLf & "M"
+                                                  form.cmdNext.PerformClick()
+                                                  form.cmdBack.PerformClick()
+                                                  form.cmdNext.PerformClick()
+                                                  Assert.Empty(dialogs.Messages)
+                                                  form.cmdBack.PerformClick()
+                                                  form.txtDropItems.Text = "L" & vbCrLf & "XL"
+                                                  form.cmdNext.PerformClick()
+                                                  form.cmdNext.PerformClick()
+                                              End Sub)
+            session.Callback("newCmdWizard")
+        End Using
+        Assert.Equal({"L", "XL"}, session.Control("Size").DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text))
+    End Sub
+
+    <Fact>
     Public Sub BadInputIsRefusedWithItsMessageAndInsertsNothing()
         Dim session As New Session()
         session.SaveAsTemplate()
@@ -188,6 +212,8 @@ Public Class NewFieldTests
                                             form.cmdOK.PerformClick()
                                         End Sub)
             session.Callback("newCmd")
+            dialogs.Expect(Of newFieldWizard)(Sub(form) form.cmdCancel.PerformClick())
+            session.Callback("newCmdWizard")
             Assert.Equal({"Wrong password!"}, dialogs.Messages)
         End Using
         Assert.Equal({"Name"}, session.Captions())
