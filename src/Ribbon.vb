@@ -509,6 +509,9 @@ errExit:
             If docFelts.Length > 1 Then
                 docFelts(UBound(docFelts)) = Nothing
                 Globals.ThisAddIn.docArray = docFelts
+                ' Rows read from the help text and title elements have no content control: dropped.
+                Dim ck As New ControlCheck
+                ck.removeDeletedControls()
             Else
                 ReDim Globals.ThisAddIn.docArray(0)
             End If
@@ -827,6 +830,15 @@ errExit:
 
         Globals.ThisAddIn.Application.ActiveDocument.Saved = True
         Globals.ThisAddIn.Application.ActiveDocument.Close()
+        ' Nothing of the closed template carries over.
+        ReDim Globals.ThisAddIn.docArray(0)
+        Globals.ThisAddIn.dlgTitle = ""
+        Globals.ThisAddIn.helpTitle = ""
+        Globals.ThisAddIn.helpText = ""
+        Globals.ThisAddIn.mandatoryStr = ""
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
     End Sub
     Public Function itEnabled(ByVal control As IRibbonControl) As Boolean
 
@@ -926,7 +938,7 @@ errExit:
 
         tmpLines(8) = "txtHelpText.SelStart = 0"
         tmpLines(9) = "tf0.SetFocus" & vbCr
-        tmpLines(10) = "mandatoryStr = """ & Replace(Globals.ThisAddIn.mandatoryStr, vbCrLf, " ") & """"
+        tmpLines(10) = "mandatoryStr = """ & Replace(Replace(Replace(Globals.ThisAddIn.mandatoryStr, vbCrLf, " "), vbCr, " "), vbLf, " ") & """"
 
         tmpLines(11) = "End Sub"
 

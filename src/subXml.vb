@@ -25,9 +25,9 @@ Module subXml
             & "<oblig>" & myFields(i).oblig & "</oblig>" & vbNewLine _
             & "<defaultText>" & replaceIllegalXML(myFields(i).defaultText) & "</defaultText></felt>" & vbNewLine
         Next
-        myXMLStr = myXMLStr & "<helpText title=" & Chr(34) & Globals.ThisAddIn.helpTitle & Chr(34) & ">" & Globals.ThisAddIn.helpText & "</helpText>" & vbNewLine _
-            & "<formTitle>" & Globals.ThisAddIn.dlgTitle & "</formTitle>" & vbNewLine _
-            & "<mandatoryMessage>" & Globals.ThisAddIn.mandatoryStr & "</mandatoryMessage>" & vbNewLine _
+        myXMLStr = myXMLStr & "<helpText title=" & Chr(34) & replaceIllegalXML(Globals.ThisAddIn.helpTitle) & Chr(34) & ">" & replaceIllegalXML(Globals.ThisAddIn.helpText) & "</helpText>" & vbNewLine _
+            & "<formTitle>" & replaceIllegalXML(Globals.ThisAddIn.dlgTitle) & "</formTitle>" & vbNewLine _
+            & "<mandatoryMessage>" & replaceIllegalXML(Globals.ThisAddIn.mandatoryStr) & "</mandatoryMessage>" & vbNewLine _
             & "</docInput>"
 
         If myXMLStr <> "" Then

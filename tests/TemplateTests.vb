@@ -16,9 +16,9 @@ Public Class TemplateTests
                                              End Sub)
             session.Callback("Button2")
             dialogs.Expect(Of helpText)(Sub(form)
-                                            form.txtHelpTitle.Text = "Help"
+                                            form.txtHelpTitle.Text = "Q & A"
                                             form.txtHelpText.Text = help
-                                            form.txtMandatoryMessage.Text = "Fill all!"
+                                            form.txtMandatoryMessage.Text = "Fill <all>!"
                                             form.cmdOK.PerformClick()
                                         End Sub)
             session.Callback("helpCmd")
@@ -37,7 +37,7 @@ Public Class TemplateTests
                                              End Sub)
             session.Callback("Button2")
             dialogs.Expect(Of helpText)(Sub(form)
-                                            Assert.Equal({"Help", "Fill in the boxes.", "Fill all!"}, {form.txtHelpTitle.Text, form.txtHelpText.Text, form.txtMandatoryMessage.Text})
+                                            Assert.Equal({"Q & A", "Fill in the boxes.", "Fill <all>!"}, {form.txtHelpTitle.Text, form.txtHelpText.Text, form.txtMandatoryMessage.Text})
                                             form.cmdReset.PerformClick()
                                             Assert.Equal({"", "", ""}, {form.txtHelpTitle.Text, form.txtHelpText.Text, form.txtMandatoryMessage.Text})
                                             form.cmdCancel.PerformClick()
@@ -45,14 +45,14 @@ Public Class TemplateTests
             session.Callback("helpCmd")
         End Using
         With session.AddIn
-            Assert.Equal({"Order", "Help", "Fill in the boxes.", "Fill all!"}, {.dlgTitle, .helpTitle, .helpText, .mandatoryStr})
+            Assert.Equal({"Order", "Q & A", "Fill in the boxes.", "Fill <all>!"}, {.dlgTitle, .helpTitle, .helpText, .mandatoryStr})
         End With
     End Sub
 
     <Fact>
     Public Sub PreviewBuildsTheDialogBoxOnceAndRunsShowBox()
         Dim session As Session = Session.ThreeFields()
-        SetTitleAndHelp(session, "Order", "Fill in the boxes.")
+        SetTitleAndHelp(session, "Fruit & Veg", "Fill in <the> boxes.")
         session.Callback("previewCmd")
         session.Callback("previewCmd")
         Dim form As Forms.UserForm = session.Doc.VBProject.VBComponents.Item("mainFrm").Designer
@@ -64,12 +64,12 @@ Public Class TemplateTests
                       "tf2 Forms.TextBox.1 102 17.25 False " & ids(2), "label2 Forms.Label.1 90 12 False ",
                       "cmdOK Forms.CommandButton.1 122.25 23 False ", "cmdCancel Forms.CommandButton.1 122.25 23 False ",
                       "helpTextFrame Forms.Frame.1 12 133.25 False ", "txtHelpText Forms.Textbox.1 6 111.25 False "}, layout)
-        Assert.Equal({"Name:", "docInputDateField", "Fill in the boxes."}, {form.Controls("label0").Caption, form.Controls("tf2").Text, form.Controls("txtHelpText").Text})
+        Assert.Equal({"Name:", "docInputDateField", "Fill in <the> boxes."}, {form.Controls("label0").Caption, form.Controls("tf2").Text, form.Controls("txtHelpText").Text})
         Assert.True(form.Controls("tf0").MultiLine)
         Assert.Equal({"Public mandatoryStr as String", "Sub Userform_Initialize()", " mainFrm.Height = cmdOK.top + 48", " mainFrm.Width = 394.0",
-                      " mainFrm.Caption = ""Order [Unregistered version]""", " mod1.initLists", "On Error Resume Next",
+                      " mainFrm.Caption = ""Fruit & Veg [Unregistered version]""", " mod1.initLists", "On Error Resume Next",
                       "If Len(mainFrm.Controls(""txtHelpText"").Name) > 0 Then txtHelpText.SetFocus", "txtHelpText.SelStart = 0",
-                      "tf0.SetFocus", "mandatoryStr = ""Fill all!""", "End Sub",
+                      "tf0.SetFocus", "mandatoryStr = ""Fill <all>!""", "End Sub",
                       "Private Sub tf0_Enter()", "cmdOK.Default = False", "End Sub",
                       "Private Sub tf0_Exit(ByVal Cancel As MSForms.ReturnBoolean)", "cmdOK.Default = True", "End Sub",
                       "Private Sub cmdCancel_Click()", "    mainFrm.hide", "    Unload mainFrm", "End sub",
@@ -78,7 +78,21 @@ Public Class TemplateTests
         Assert.Contains(CodeLines(session, "mod1"), Function(line) line.StartsWith("Public Sub OK_Click()"))
         Dim part As String = session.Doc.CustomXMLParts.SelectByNamespace("docSpace")(1).XML
         Assert.Contains("<caption>Name</caption><id>" & ids(0) & "</id><lines>3</lines><type>text</type><oblig>True</oblig>", part)
-        Assert.Contains("<helpText title=""Help"">Fill in the boxes.</helpText><formTitle>Order</formTitle><mandatoryMessage>Fill all!</mandatoryMessage>", part)
+        Assert.Contains("<helpText title=""Q &amp; A"">Fill in &lt;the&gt; boxes.</helpText><formTitle>Fruit &amp; Veg</formTitle><mandatoryMessage>Fill &lt;all&gt;!</mandatoryMessage>", part)
+    End Sub
+
+    <Fact>
+    Public Sub AMandatoryMessageOnTwoLinesIsOneLineOfTheDialogsCode()
+        Dim session As Session = Session.ThreeFields()
+        Using dialogs As New Dialogs()
+            dialogs.Expect(Of helpText)(Sub(form)
+                                            form.txtMandatoryMessage.Text = "Please fill in:" & vbLf & "the customer name"
+                                            form.cmdOK.PerformClick()
+                                        End Sub)
+            session.Callback("helpCmd")
+        End Using
+        session.Callback("previewCmd")
+        Assert.Contains("mandatoryStr = ""Please fill in: the customer name""", CodeLines(session, "mainFrm"))
     End Sub
 
     <Fact>
@@ -131,22 +145,28 @@ Public Class TemplateTests
         Assert.Equal(1, later.Word.Documents.Count)
         Assert.Equal(IO.Path.GetFileName(path), later.Doc.Name)
         With later.AddIn
-            Assert.Equal({"Order", "Help", "Fill in the boxes.", "Fill all!"}, {.dlgTitle, .helpTitle, .helpText, .mandatoryStr})
+            Assert.Equal({"Order", "Q & A", "Fill in the boxes.", "Fill <all>!"}, {.dlgTitle, .helpTitle, .helpText, .mandatoryStr})
         End With
-        ' Edit and preview see the fields after ControlCheck, as here.
-        Dim check As New ControlCheck()
-        check.removeDeletedControls()
         Assert.Equal(fields, later.AddIn.docArray.Take(3).Select(Function(f) f.caption & "|" & f.id))
         Assert.Equal({"A & B", "<x>", "Plain"}, later.Captions())
+        later.AddField("Fourth")
+        Assert.Equal({"A & B", "<x>", "Plain", "Fourth"}, later.Captions())
     End Sub
 
     <Fact>
-    Public Sub CloseClosesTheTemplateWithoutSaving()
+    Public Sub CloseClosesTheTemplateWithoutSavingAndKeepsNothingOfIt()
         Dim session As New Session()
         Dim path As String = session.SaveAsTemplate()
         session.AddField("Name")
+        SetTitleAndHelp(session, "Order", "Fill in the boxes.")
+        session.Invalidated.Clear()
         session.Callback("closeCmd")
         Assert.Equal(0, session.Word.Documents.Count)
+        Assert.Equal(New Field() {Nothing}, session.AddIn.docArray)
+        With session.AddIn
+            Assert.Equal({"", "", "", ""}, {.dlgTitle, .helpTitle, .helpText, .mandatoryStr})
+        End With
+        Assert.Equal({"editCmd", "previewCmd", "newRef"}, session.Invalidated)
         Assert.Empty(session.Word.Documents.Open(path).ContentControls)
     End Sub
 
