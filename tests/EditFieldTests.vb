@@ -7,6 +7,15 @@ Public Class EditFieldTests
         Return control.DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text).ToArray()
     End Function
 
+    ''' <summary>Edit Fields opens the editor of the field at that place, then closes.</summary>
+    Private Shared Sub ExpectEditorOf(ByVal dialogs As Dialogs, ByVal index As Integer)
+        dialogs.Expect(Of FieldFrm)(Sub(form)
+                                        form.fieldList.SelectedIndex = index
+                                        form.editCmd.PerformClick()
+                                        form.closeCmd.PerformClick()
+                                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub FieldListShowsSelectsMarksAndReordersFields()
         Dim session As Session = Session.ThreeFields()
@@ -40,11 +49,7 @@ Public Class EditFieldTests
         Dim session As Session = Session.ThreeFields()
         Dim id As String = session.AddIn.docArray(0).id
         Using dialogs As New Dialogs()
-            dialogs.Expect(Of FieldFrm)(Sub(form)
-                                            form.fieldList.SelectedIndex = 0
-                                            form.editCmd.PerformClick()
-                                            form.closeCmd.PerformClick()
-                                        End Sub)
+            ExpectEditorOf(dialogs, 0)
             dialogs.Expect(Of editTextField)(Sub(form)
                                                  Assert.Equal("Name", form.txtLedetekst.Text)
                                                  form.txtLedetekst.Text = "Full name"
@@ -63,11 +68,7 @@ Public Class EditFieldTests
     Public Sub EditDropDownReplacesTheEntriesAndTheTitle()
         Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
-            dialogs.Expect(Of FieldFrm)(Sub(form)
-                                            form.fieldList.SelectedIndex = 1
-                                            form.editCmd.PerformClick()
-                                            form.closeCmd.PerformClick()
-                                        End Sub)
+            ExpectEditorOf(dialogs, 1)
             dialogs.Expect(Of editDropDown)(Sub(form)
                                                 Assert.Equal({"green", "red"}, form.cmbItems.Items.Cast(Of String)())
                                                 form.itemTxt.Text = "blue"
@@ -149,11 +150,7 @@ Public Class EditFieldTests
     Public Sub EditDropDownStaysOpenWithItsEditsWhileDoneIsRefused()
         Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
-            dialogs.Expect(Of FieldFrm)(Sub(form)
-                                            form.fieldList.SelectedIndex = 1
-                                            form.editCmd.PerformClick()
-                                            form.closeCmd.PerformClick()
-                                        End Sub)
+            ExpectEditorOf(dialogs, 1)
             dialogs.Expect(Of editDropDown)(Sub(form)
                                                 form.cmbItems.SelectedIndex = 0
                                                 form.cmbDelete.PerformClick()

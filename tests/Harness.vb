@@ -208,10 +208,6 @@ Friend Class Dialogs
         Next
     End Sub
 
-    ''' <summary>
-    ''' The add-in leaves the dialogs it showed undisposed; they are disposed here, since Mono's
-    ''' finalizer fails to dispose a form.
-    ''' </summary>
     ''' <summary>A step that fails closes its window; the failure is raised when the test ends.</summary>
     Private Sub run(ByVal stepAction As Action(Of Form), ByVal form As Form)
         Try
@@ -222,6 +218,10 @@ Friend Class Dialogs
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The add-in leaves the dialogs it showed undisposed; they are disposed here, since Mono's
+    ''' finalizer fails to dispose a form.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
         For Each form In handled
