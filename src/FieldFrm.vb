@@ -49,7 +49,7 @@ Partial Public Class FieldFrm
             initFrm(0)
         End If
     End Sub
-    Public Sub ArrayRemoveItem(ByVal ItemArray As Object, ByVal ItemElement As Integer)
+    Public Sub ArrayRemoveItem(Of T)(ByRef ItemArray As T(), ByVal ItemElement As Integer)
 
         If Not IsArray(ItemArray) Then
             Err.Raise(13, , "Type Mismatch")
@@ -203,10 +203,7 @@ NotDynamicError:
         If fieldList.SelectedIndex < 0 Then Exit Sub
         Dim cCtrl As ContentControl = ControlCheck.getControl(Globals.ThisAddIn.docArray(selectedIndex).id)
         If cCtrl IsNot Nothing Then cCtrl.Delete(True)
-        ' ArrayRemoveItem moves the later fields down; its ReDim does not reach docArray, so the
-        ' slot left over at the end is cut off here.
         ArrayRemoveItem(Globals.ThisAddIn.docArray, selectedIndex)
-        ReDim Preserve Globals.ThisAddIn.docArray(UBound(Globals.ThisAddIn.docArray) - 1)
         fieldsDeleted(selectedIndex)
     End Sub
 

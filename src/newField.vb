@@ -70,7 +70,7 @@ Public Class newField
     ''' Raises error 13 for a non-array and error 9 for an index outside the bounds, the same codes
     ''' VB uses for these cases. Then it shifts later elements down one place.
     ''' </summary>
-    Public Sub ArrayRemoveItem(ByVal ItemArray As Object, ByVal ItemElement As Integer)
+    Public Sub ArrayRemoveItem(Of T)(ByRef ItemArray As T(), ByVal ItemElement As Integer)
         If Not IsArray(ItemArray) Then
             Err.Raise(13, , "Type Mismatch")
             Exit Sub

@@ -90,7 +90,7 @@ Public Class newFieldWizard
     ''' Raises error 13 for a non-array and error 9 for an index outside the bounds; later elements
     ''' shift down one place, e.g. removing 1 from {a, b, c} leaves {a, c}.
     ''' </summary>
-    Sub ArrayRemoveItem(ByVal ItemArray As Object, ByVal ItemElement As Integer)
+    Sub ArrayRemoveItem(Of T)(ByRef ItemArray As T(), ByVal ItemElement As Integer)
 
         Dim i As Long
         Dim x As Long
