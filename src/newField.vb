@@ -139,6 +139,49 @@ Err_Trap:
             .oblig = cmdYes.Checked
         End With
 
+        ' A drop-down list is checked before the document or docArray is touched, so a refused
+        ' list loses no selected text.
+        Dim sArray() As String = Nothing
+        If type = "drop" Then
+            Dim s As String
+            ReDim sArray(0)
+            s = String.Join(vbCrLf, txtDropItems.Lines)
+
+            Do While InStr(s, Chr(13))
+                p = InStr(s, Chr(13))
+                sArray(UBound(sArray)) = Microsoft.VisualBasic.Left(s, p - 1)
+                ' Skips the carriage return and the line feed after it, since the lines
+                ' are joined with CRLF. For "a" CR LF "b", p is 2, Left gives
+                ' "a", and Right keeps 4 - 2 - 1 = 1 character, "b".
+                s = Microsoft.VisualBasic.Right(s, s.Length - p - 1)
+                ReDim Preserve sArray(UBound(sArray) + 1)
+            Loop
+
+            sArray(UBound(sArray)) = s
+            ' A UBound below 1 means only one entry was found, because the last piece after
+            ' the final line break always fills the top slot.
+            If UBound(sArray) < 1 Then
+                MsgBox("Please add 2 or more drop down list items!")
+                txtDropItems.Focus()
+                Exit Sub
+            End If
+
+            ' Sorting a copy puts equal entries next to each other, so comparing each entry with
+            ' the one before it finds every duplicate; the list keeps the order they were typed in.
+            Dim sorted() As String = sArray.Clone()
+            Array.Sort(sorted)
+            oldie = sorted(0)
+            For nn = 1 To UBound(sorted)
+                If oldie = sorted(nn) Then
+                    MsgBox("Two or more drop down list items with the same name found!")
+                    txtDropItems.Focus()
+                    Exit Sub
+                Else
+                    oldie = sorted(nn)
+                End If
+            Next
+        End If
+
         ' The last slot of docArray is kept empty for the next field. The new field fills it here,
         ' and the array grows by one further down so a spare slot exists again.
         Globals.ThisAddIn.docArray(UBound(Globals.ThisAddIn.docArray)) = bM
@@ -186,45 +229,9 @@ Err_Trap:
                 .ParentContentControl.DateDisplayFormat = customDate.Text
                 Globals.ThisAddIn.dateFrmExist = True
                 Globals.ThisAddIn.currentLangDate = listFormats.Text
+                .MoveRight(Word.WdUnits.wdCharacter, 1)
 
             ElseIf bM.type = "drop" Then
-                Dim sArray(), s As String
-                ReDim sArray(0)
-                s = String.Join(vbCrLf, txtDropItems.Lines)
-
-                Do While InStr(s, Chr(13))
-                    p = InStr(s, Chr(13))
-                    sArray(UBound(sArray)) = Microsoft.VisualBasic.Left(s, p - 1)
-                    ' Skips the carriage return and the line feed after it, since the lines
-                    ' are joined with CRLF. For "a" CR LF "b", p is 2, Left gives
-                    ' "a", and Right keeps 4 - 2 - 1 = 1 character, "b".
-                    s = Microsoft.VisualBasic.Right(s, s.Length - p - 1)
-                    ReDim Preserve sArray(UBound(sArray) + 1)
-                Loop
-
-                sArray(UBound(sArray)) = s
-                ' A UBound below 1 means only one entry was found, because the last piece after
-                ' the final line break always fills the top slot.
-                If UBound(sArray) < 1 Then
-                    MsgBox("Please add 2 or more drop down list items!")
-                    txtDropItems.Focus()
-                    Exit Sub
-                End If
-
-                ' Sorting puts equal entries next to each other, so comparing each entry with the
-                ' one before it finds every duplicate.
-                Array.Sort(sArray)
-                oldie = sArray(0)
-                For nn = 1 To UBound(sArray)
-                    If oldie = sArray(nn) Then
-                        MsgBox("Two or more drop down list items with the same name found!")
-                        txtDropItems.Focus()
-                        Exit Sub
-                    Else
-                        oldie = sArray(nn)
-                    End If
-                Next
-
                 .Range.ContentControls.Add(contType)
                 .ParentContentControl.Title = bM.caption
                 bM.id = .ParentContentControl.ID

@@ -200,9 +200,8 @@ itemError:
                 txtDropItems.Focus()
                 Exit Sub
             End If
-            ' arr refers to the same array as items, so sorting it also sorts items, and the list
-            ' entries are added in sorted order.
-            Dim arr() As String = items
+            ' arr is a copy, so sorting it leaves items, and the list entries, in the order typed.
+            Dim arr() As String = items.Clone()
             Array.Sort(arr)
             Dim x1 As String = arr(0)
             Dim x2 As Integer
@@ -297,6 +296,7 @@ itemError:
                 .ParentContentControl.DateDisplayFormat = txtDateFormat.Text
                 Globals.ThisAddIn.dateFrmExist = True
                 Globals.ThisAddIn.currentLangDate = listFormats.Text
+                .MoveRight(WdUnits.wdCharacter, 1)
             ElseIf feltet.type = "drop" Then
                 .Range.ContentControls.Add(contType)
                 .ParentContentControl.Title = feltet.caption

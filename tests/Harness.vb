@@ -88,7 +88,7 @@ Friend Class Session
                                  End Sub)
         session.AddField("Colour", Sub(form)
                                        form.RadioDrop.Checked = True
-                                       form.txtDropItems.Text = "red" & vbCrLf & "green"
+                                       form.txtDropItems.Text = "green" & vbCrLf & "red"
                                    End Sub)
         session.AddField("Due", Sub(form) form.RadioDate.Checked = True)
         Return session

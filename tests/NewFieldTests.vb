@@ -56,7 +56,7 @@ Public Class NewFieldTests
         Assert.Equal({"Colour", "Due"}, session.Doc.ContentControls.Cast(Of Word.ContentControl)().Select(Function(c) c.Title))
         Dim colour As Word.ContentControl = session.Control("Colour")
         Assert.Equal(Word.WdContentControlType.wdContentControlDropdownList, colour.Type)
-        Assert.Equal({"blue", "green", "red"}, colour.DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text))
+        Assert.Equal({"red", "green", "blue"}, colour.DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text))
         Dim due As Word.ContentControl = session.Control("Due")
         Assert.Equal({"d.M.yyyy", "1033", CStr(english)}, {due.DateDisplayFormat, CStr(due.DateDisplayLocale), due.Tag})
         Assert.Equal({colour.ID, due.ID}, session.AddIn.docArray.Take(2).Select(Function(f) f.id))
@@ -102,7 +102,7 @@ Public Class NewFieldTests
         Dim notes As Field = session.AddIn.docArray(0)
         Assert.Equal({"text", "4", "none", "True"}, {notes.type, CStr(notes.lines), notes.defaultText, CStr(notes.oblig)})
         Assert.Equal(Word.WdContentControlType.wdContentControlText, session.Control("Notes").Type)
-        Assert.Equal({"L", "M", "S"}, session.Control("Size").DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text))
+        Assert.Equal({"S", "M", "L"}, session.Control("Size").DropdownListEntries.Cast(Of Word.ContentControlListEntry)().Select(Function(e) e.Text))
         Dim delivery As Word.ContentControl = session.Control("Delivery")
         Dim culture As CultureInfo = CultureInfo.GetCultureInfo(delivery.DateDisplayLocale)
         Assert.Equal(GetLocalAPIS.getFormats(culture.LCID)(1), delivery.DateDisplayFormat)
@@ -138,7 +138,9 @@ Public Class NewFieldTests
     Public Sub BadInputIsRefusedWithItsMessageAndInsertsNothing()
         Dim session As New Session()
         session.SaveAsTemplate()
+        session.Doc.Content.InsertXML("<t>Dear customer</t>")
         session.AddField("Name")
+        session.Doc.Content.Select()
         Using dialogs As New Dialogs()
             dialogs.Expect(Of newField)(Sub(form)
                                             form.cmdOK.PerformClick()
@@ -173,8 +175,9 @@ Public Class NewFieldTests
                           "Field name already exists, please choose a different name!",
                           "Two or more drop down list items with the same name found!"}, dialogs.Messages)
         End Using
-        Assert.Equal(2, session.AddIn.docArray.Length)
+        Assert.Equal({"Name"}, session.Captions())
         Assert.Single(session.Doc.ContentControls.Cast(Of Word.ContentControl)())
+        Assert.Equal("Dear customer", session.Doc.Content.Text)
     End Sub
 
     <Fact>
