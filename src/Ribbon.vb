@@ -927,9 +927,9 @@ errExit:
         tmpLines(2) = " mainFrm.Height = " & tmpStr
         tmpLines(3) = " mainFrm.Width = " & tmpString
         If My.Settings.Demo = True Then
-            tmpLines(4) = " mainFrm.Caption = """ & Globals.ThisAddIn.dlgTitle & " [Unregistered version]"""
+            tmpLines(4) = " mainFrm.Caption = """ & Replace(Globals.ThisAddIn.dlgTitle, """", """""") & " [Unregistered version]"""
         Else
-            tmpLines(4) = " mainFrm.Caption = """ & Globals.ThisAddIn.dlgTitle & """"
+            tmpLines(4) = " mainFrm.Caption = """ & Replace(Globals.ThisAddIn.dlgTitle, """", """""") & """"
         End If
 
         tmpLines(5) = " mod1.initLists"
@@ -938,7 +938,8 @@ errExit:
 
         tmpLines(8) = "txtHelpText.SelStart = 0"
         tmpLines(9) = "tf0.SetFocus" & vbCr
-        tmpLines(10) = "mandatoryStr = """ & Replace(Replace(Replace(Globals.ThisAddIn.mandatoryStr, vbCrLf, " "), vbCr, " "), vbLf, " ") & """"
+        ' A quote is doubled, as a VBA string literal needs.
+        tmpLines(10) = "mandatoryStr = """ & Replace(Replace(Replace(Replace(Globals.ThisAddIn.mandatoryStr, vbCrLf, " "), vbCr, " "), vbLf, " "), """", """""") & """"
 
         tmpLines(11) = "End Sub"
 
@@ -1006,7 +1007,7 @@ errExit:
     End Sub
     Public Function replaceSpecialCharacters(ByVal title As String) As String
         If InStr(title, " & ") Then
-            Replace(title, "&", "&amp;")
+            title = Replace(title, "&", "&amp;")
             Return title
         End If
         Return title

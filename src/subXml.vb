@@ -25,7 +25,8 @@ Module subXml
             & "<oblig>" & myFields(i).oblig & "</oblig>" & vbNewLine _
             & "<defaultText>" & replaceIllegalXML(myFields(i).defaultText) & "</defaultText></felt>" & vbNewLine
         Next
-        myXMLStr = myXMLStr & "<helpText title=" & Chr(34) & replaceIllegalXML(Globals.ThisAddIn.helpTitle) & Chr(34) & ">" & replaceIllegalXML(Globals.ThisAddIn.helpText) & "</helpText>" & vbNewLine _
+        ' The help title stands in an attribute between quotes, so its own quotes are escaped too.
+        myXMLStr = myXMLStr & "<helpText title=" & Chr(34) & Replace(replaceIllegalXML(Globals.ThisAddIn.helpTitle), Chr(34), "&quot;") & Chr(34) & ">" & replaceIllegalXML(Globals.ThisAddIn.helpText) & "</helpText>" & vbNewLine _
             & "<formTitle>" & replaceIllegalXML(Globals.ThisAddIn.dlgTitle) & "</formTitle>" & vbNewLine _
             & "<mandatoryMessage>" & replaceIllegalXML(Globals.ThisAddIn.mandatoryStr) & "</mandatoryMessage>" & vbNewLine _
             & "</docInput>"
@@ -84,7 +85,7 @@ Module subXml
      & "<customUI xmlns=" & Chr(34) & "http://schemas.microsoft.com/office/2006/01/customui" & Chr(34) & ">" & vbCr _
      & "<ribbon>" & vbCr _
      & "<tabs>" & vbCr _
-     & "<tab id=" & Chr(34) & "MinTab" & Chr(34) & " Label=" & Chr(34) & "Min label" & Chr(34) & ">" & vbCr _
+     & "<tab id=" & Chr(34) & "MinTab" & Chr(34) & " label=" & Chr(34) & "Min label" & Chr(34) & ">" & vbCr _
      & "<group id=" & Chr(34) & "docInput" & Chr(34) & " label=" & Chr(34) & "View dialog box" & Chr(34) & ">" & vbCr _
      & "<button id=" & Chr(34) & "viewBox" & Chr(34) & " size=" & Chr(34) & "large" & Chr(34) & " label=" & Chr(34) & "WEEEEE" & Chr(34) & " onAction=" & Chr(34) & "mod1.restoreBox" & Chr(34) & " />" & vbCr _
      & "</group>" & vbCr _
@@ -133,7 +134,7 @@ Module subXml
         ' InsertXML replaces the document content with the modified package, which is how the new
         ' part and relationship reach the document.
         range.InsertXML(docXml.OuterXml)
-        docXml.Save("c:\Users\valvivia\Desktop\1.xml")
+        docXml.Save(IO.Path.Combine(IO.Path.GetTempPath(), "1.xml"))
 
     End Sub
 End Module

@@ -82,17 +82,27 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
-    Public Sub AMandatoryMessageOnTwoLinesIsOneLineOfTheDialogsCode()
+    Public Sub QuotesAndLineBreaksInTheTextsKeepTheDialogsCodeAndThePartWhole()
         Dim session As Session = Session.ThreeFields()
         Using dialogs As New Dialogs()
+            dialogs.Expect(Of editFormTitle)(Sub(form)
+                                                 form.txtLedetekst.Text = "The ""Shop"""
+                                                 form.cmdOK.PerformClick()
+                                             End Sub)
+            session.Callback("Button2")
             dialogs.Expect(Of helpText)(Sub(form)
-                                            form.txtMandatoryMessage.Text = "Please fill in:" & vbLf & "the customer name"
+                                            form.txtHelpTitle.Text = "Say ""hi"""
+                                            form.txtMandatoryMessage.Text = "Please fill in:" & vbLf & "the ""customer"" name"
                                             form.cmdOK.PerformClick()
                                         End Sub)
             session.Callback("helpCmd")
         End Using
         session.Callback("previewCmd")
-        Assert.Contains("mandatoryStr = ""Please fill in: the customer name""", CodeLines(session, "mainFrm"))
+        Dim code As String() = CodeLines(session, "mainFrm")
+        Assert.Contains(" mainFrm.Caption = ""The """"Shop"""" [Unregistered version]""", code)
+        Assert.Contains("mandatoryStr = ""Please fill in: the """"customer"""" name""", code)
+        Dim part = session.Doc.CustomXMLParts.SelectByNamespace("docSpace")(1)
+        Assert.Equal("Say ""hi""", part.SelectSingleNode("/ns0:docInput[1]/ns0:helpText[1]").Attributes(1).Text)
     End Sub
 
     <Fact>
