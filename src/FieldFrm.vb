@@ -92,7 +92,7 @@ NotDynamicError:
 
     Private Sub upCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles upCmd.Click
         'Change index number of selected item with next upper item
-        If fieldList.SelectedIndex = 0 Then
+        If fieldList.SelectedIndex <= 0 Then
         Else
             Dim tempstr As Field
             ' Swaps the entry with the one above it, then reselects it at its new position. For
@@ -107,7 +107,7 @@ NotDynamicError:
 
     Private Sub downCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles downCmd.Click
         'Change index number of selected item with next lower item
-        If fieldList.SelectedIndex < fieldList.Items.Count - 1 Then
+        If fieldList.SelectedIndex >= 0 And fieldList.SelectedIndex < fieldList.Items.Count - 1 Then
             Dim tempstr As Field
             tempstr = Globals.ThisAddIn.docArray(selectedIndex + 1)
             Globals.ThisAddIn.docArray(selectedIndex + 1) = Globals.ThisAddIn.docArray(selectedIndex)
@@ -145,6 +145,7 @@ NotDynamicError:
     End Sub
 
     Private Sub cmdYes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdYes.CheckedChanged
+        If fieldList.SelectedIndex < 0 Then Exit Sub
         If cmdYes.Checked = True Then
             ' This runs on both check and uncheck, so clicking No also clears oblig.
             Globals.ThisAddIn.docArray(fieldList.SelectedIndex).oblig = True

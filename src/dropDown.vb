@@ -37,7 +37,7 @@ Public Class dropDown
     End Sub
 
     Private Sub cmbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbEdit.Click
-        If cmbItems.Items.Count = 0 Then
+        If cmbItems.SelectedIndex < 0 Then
             Exit Sub
         End If
         Dim editItem As String
@@ -45,11 +45,18 @@ Public Class dropDown
         If editItem = "" Then
             Exit Sub
         End If
+        ' As in Add, no two entries may have the same text; the edited entry itself is no clash.
+        For x As Integer = 0 To cmbItems.Items.Count - 1
+            If editItem = cmbItems.Items(x) And x <> cmbItems.SelectedIndex Then
+                MsgBox("An item with the same name already exist, please choose a different name!")
+                Exit Sub
+            End If
+        Next
         cmbItems.Items(cmbItems.SelectedIndex) = editItem
     End Sub
 
     Private Sub cmbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDelete.Click
-        If cmbItems.Items.Count = 0 Then
+        If cmbItems.SelectedIndex < 0 Then
             Exit Sub
         End If
         cmbItems.Items.RemoveAt(cmbItems.SelectedIndex)
@@ -73,7 +80,8 @@ Public Class dropDown
         Dim tmpInt As Integer
         Dim tmpStr As String
         tmpInt = cmbItems.SelectedIndex
-        If cmbItems.SelectedIndex = cmbItems.Items.Count - 1 Then Exit Sub
+        ' This exits for the bottom entry and when nothing is selected.
+        If tmpInt < 0 Or cmbItems.SelectedIndex = cmbItems.Items.Count - 1 Then Exit Sub
         tmpStr = cmbItems.Items(tmpInt + 1)
         cmbItems.Items(tmpInt + 1) = cmbItems.Items(tmpInt)
         cmbItems.Items(tmpInt) = tmpStr

@@ -47,7 +47,7 @@ Public Class editDropDown
     End Sub
 
     Private Sub cmbEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbEdit.Click
-        If cmbItems.Items.Count <> 0 Then
+        If cmbItems.SelectedIndex >= 0 Then
 RedoInput:
             Dim inName As String = InputBox("Drop Down List Item Name:", "Enter Item Name:", cmbItems.SelectedItem)
             If inName <> "" Then
@@ -65,7 +65,7 @@ RedoInput:
         End If
     End Sub
     Private Sub cmbDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDelete.Click
-        If cmbItems.Items.Count <> 0 Then
+        If cmbItems.SelectedIndex >= 0 Then
             cmbItems.Items.RemoveAt(cmbItems.SelectedIndex)
             ' The last item is selected after a delete. An emptied list gives -1, meaning no
             ' selection.
@@ -75,7 +75,7 @@ RedoInput:
     Private Sub cmbUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbUp.Click
         Dim ind As Integer
         ind = cmbItems.SelectedIndex
-        If cmbItems.SelectedIndex <> 0 Then
+        If cmbItems.SelectedIndex > 0 Then
             Dim strA As String = cmbItems.Items(ind - 1)
             cmbItems.Items(ind - 1) = cmbItems.Items(ind)
             cmbItems.Items(ind) = strA
@@ -86,7 +86,7 @@ RedoInput:
     Private Sub cmbDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDown.Click
         Dim ind As Integer
         ind = cmbItems.SelectedIndex
-        If cmbItems.SelectedIndex <> cmbItems.Items.Count - 1 Then
+        If cmbItems.SelectedIndex >= 0 And cmbItems.SelectedIndex <> cmbItems.Items.Count - 1 Then
             Dim strA As String = cmbItems.Items(ind + 1)
             cmbItems.Items(ind + 1) = cmbItems.Items(ind)
             cmbItems.Items(ind) = strA

@@ -71,6 +71,10 @@ Public Class EditFieldTests
             ExpectEditorOf(dialogs, 1)
             dialogs.Expect(Of editDropDown)(Sub(form)
                                                 Assert.Equal({"green", "red"}, form.cmbItems.Items.Cast(Of String)())
+                                                ' Nothing is selected yet: these change nothing.
+                                                form.cmbUp.PerformClick()
+                                                form.cmbDown.PerformClick()
+                                                form.cmbDelete.PerformClick()
                                                 form.itemTxt.Text = "blue"
                                                 form.cmdAdd.PerformClick()
                                                 form.cmbUp.PerformClick()
