@@ -40,8 +40,8 @@ Public Class ProtectionPass
     End Sub
 
     ''' <summary>
-    ''' Only error 5485 counts as a wrong password; any other exception returns True, like an
-    ''' accepted password.
+    ''' Any exception means that the password did not protect or unprotect the document: error 5485
+    ''' is a wrong password, any other one a failure of its own.
     ''' </summary>
     Private Function testPassword(ByVal passWrd As Object, ByVal protect As Boolean) As Boolean
         Dim oProtection As Boolean
@@ -53,7 +53,7 @@ Public Class ProtectionPass
                 If Err.Number = 5485 Then
                     oProtection = False
                 Else
-                    Return True
+                    Return False
                 End If
             End Try
             Return oProtection
@@ -65,7 +65,7 @@ Public Class ProtectionPass
                 If Err.Number = 5485 Then
                     oProtection = False
                 Else
-                    Return True
+                    Return False
                 End If
             End Try
             Return oProtection

@@ -505,11 +505,12 @@ errExit:
             Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
             Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
 
-            ReDim Preserve docFelts(UBound(docFelts) - 1)
+            ' The loop leaves the last slot empty: it stays as docArray's spare slot.
             If docFelts.Length > 1 Then
                 docFelts(UBound(docFelts)) = Nothing
                 Globals.ThisAddIn.docArray = docFelts
-                ' Rows read from the help text and title elements have no content control: dropped.
+                ' Rows read from the help text, title and mandatory message elements have no
+                ' content control: dropped.
                 Dim ck As New ControlCheck
                 ck.removeDeletedControls()
             Else
@@ -679,7 +680,9 @@ errExit:
                 Try
                     Globals.ThisAddIn.Application.Documents.Open(openFileDialog.FileName.ToString())
                 Catch ex As Exception
-
+                    ' Nothing was opened: the active document is another one, so choose again.
+                    MsgBox(ex.Message)
+                    Continue Do
                 End Try
                 If isDocInput() Then
                     Exit Sub

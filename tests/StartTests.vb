@@ -21,6 +21,14 @@ Public Class StartTests
         Assert.All(fieldButtons, Sub(id) Assert.False(session.Callback(id, "getEnabled")))
         session.SaveAsTemplate()
         session.AddField("Name")
+        ' A message of spaces leaves no row after the field in the part.
+        Using dialogs As New Dialogs()
+            dialogs.Expect(Of helpText)(Sub(form)
+                                            form.txtMandatoryMessage.Text = " "
+                                            form.cmdOK.PerformClick()
+                                        End Sub)
+            session.Callback("helpCmd")
+        End Using
         Assert.Subset(New HashSet(Of String)(session.Invalidated), New HashSet(Of String)(fieldButtons))
         Assert.All(fieldButtons, Sub(id) Assert.True(session.Callback(id, "getEnabled")))
         Dim path As String = session.SaveTemplate()
