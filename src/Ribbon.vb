@@ -747,7 +747,7 @@ errExit:
                         End If
                     Catch ex As Exception
                         MsgBox("An error occured while downloading update, please try again.", vbCritical)
-
+                        Exit Sub
 
                     End Try
 
@@ -756,6 +756,7 @@ errExit:
                         zip.ExtractArchive(tmpStr & ".zip", tmpStr)
                     Catch a As Exception
                         System.Windows.Forms.MessageBox.Show(a.Message)
+                        Exit Sub
                     End Try
                     'Creates new batchfile that runs the setup program
                     Try

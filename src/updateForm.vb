@@ -60,6 +60,7 @@ Public Class updateForm
                     Dim x As Integer
                     x = MsgBox("Are you sure you want to cancel the update?", MsgBoxStyle.YesNo)
                     If x = 6 Then
+                        DownloadRequest.Abort()
                         RaiseEvent DownloadCancelled()
                         Return False
                     Else
@@ -70,7 +71,7 @@ Public Class updateForm
                 iByteSize = Stream.Read(byteBuffer, 0, 256)
                 FS.Write(byteBuffer, 0, iByteSize)
                 iDownloaded = iDownloaded + iByteSize
-                If DownloadResponse.ContentLength < iDownloaded Then
+                If 0 <= DownloadResponse.ContentLength And DownloadResponse.ContentLength < iDownloaded Then
                     RaiseEvent AmountDownloadedChanged(DownloadResponse.ContentLength)
                 Else
                     RaiseEvent AmountDownloadedChanged(iDownloaded)
@@ -126,7 +127,12 @@ Public Class updateForm
     Private Sub Event_FileDownloadSizeObtained(ByVal iFileSize As Long) Handles Me.FileDownloadSizeObtained
 
         ProgBar.Value = 0
-        ProgBar.Maximum = Convert.ToInt32(iFileSize)
+        ' A server that sends no length gives -1: the bar then only shows that the download goes on.
+        If iFileSize < 0 Then
+            ProgBar.Style = ProgressBarStyle.Marquee
+        Else
+            ProgBar.Maximum = Convert.ToInt32(iFileSize)
+        End If
 
     End Sub
 
@@ -174,8 +180,12 @@ Public Class updateForm
     ''<remarks></remarks>
     Private Sub Event_AmountDownloadedChanged(ByVal iNewProgress As Long) Handles Me.AmountDownloadedChanged
 
-        ProgBar.Value = Convert.ToInt32(iNewProgress)
-        lblProgress.Text = FormatFileSize(iNewProgress) & " of " & FormatFileSize(ProgBar.Maximum) & " downloaded"
+        If ProgBar.Style = ProgressBarStyle.Marquee Then
+            lblProgress.Text = FormatFileSize(iNewProgress) & " downloaded"
+        Else
+            ProgBar.Value = Convert.ToInt32(iNewProgress)
+            lblProgress.Text = FormatFileSize(iNewProgress) & " of " & FormatFileSize(ProgBar.Maximum) & " downloaded"
+        End If
         Me.Text = "Downloading update..."
         System.Windows.Forms.Application.DoEvents()
 

@@ -13,49 +13,53 @@ Module zip
         Dim entry As ZipEntry
         Dim s As ZipInputStream = _
             New ZipInputStream(New System.IO.FileStream(zipFilename, IO.FileMode.Open, IO.FileAccess.Read))
-        entry = s.GetNextEntry
+        ' The streams are closed however extraction ends.
+        Try
+            entry = s.GetNextEntry
 
-        Directory.CreateDirectory(ExtractDir)
+            Directory.CreateDirectory(ExtractDir)
 
-        Do While Not entry Is Nothing
-            Dim targetPath As String = ResolveEntryPath(ExtractDir, entry.Name)
-            If targetPath Is Nothing Then
-                ' Entry resolves outside the extraction folder; skip it.
-            ElseIf entry.IsDirectory = True Then
-                Directory.CreateDirectory(targetPath)
-            Else
-                If Directory.Exists(Path.GetDirectoryName(targetPath)) = False Then
-                    Directory.CreateDirectory(Path.GetDirectoryName(targetPath))
+            Do While Not entry Is Nothing
+                Dim targetPath As String = ResolveEntryPath(ExtractDir, entry.Name)
+                If targetPath Is Nothing Then
+                    ' Entry resolves outside the extraction folder; skip it.
+                ElseIf entry.IsDirectory = True Then
+                    Directory.CreateDirectory(targetPath)
+                Else
+                    If Directory.Exists(Path.GetDirectoryName(targetPath)) = False Then
+                        Directory.CreateDirectory(Path.GetDirectoryName(targetPath))
+                    End If
+
+                    ' FileMode.Create overwrites an existing file with the same name.
+                    fs = New FileStream(targetPath, FileMode.Create, FileAccess.Write)
+                    Dim data(4096) As Byte
+                    Dim lngth As Integer = s.Read(data, 0, 4096)
+
+                    Do While lngth > 0
+                        fs.Write(data, 0, lngth)
+                        lngth = s.Read(data, 0, 4096)
+                    Loop
+
+                    fs.Close()
                 End If
 
-                ' FileMode.Create overwrites an existing file with the same name.
-                fs = New FileStream(targetPath, FileMode.Create, FileAccess.Write)
-                Dim data(4096) As Byte
-                Dim lngth As Integer = s.Read(data, 0, 4096)
-
-                Do While lngth > 0
-                    fs.Write(data, 0, lngth)
-                    lngth = s.Read(data, 0, 4096)
-                Loop
-
-                fs.Close()
+                ' A failure reading the next entry is raised to the caller. Files already written
+                ' stay in place.
+                Try
+                    entry = s.GetNextEntry
+                Catch ex As Exception
+                    Throw
+                End Try
+            Loop
+        Finally
+            If Not s Is Nothing Then
+                s.Close()
             End If
 
-            ' A failure reading the next entry ends the loop without raising. Files already
-            ' written stay in place.
-            Try
-                entry = s.GetNextEntry
-            Catch ex As Exception
-                entry = Nothing
-            End Try
-        Loop
-        If Not s Is Nothing Then
-            s.Close()
-        End If
-
-        If Not fs Is Nothing Then
-            fs.Close()
-        End If
+            If Not fs Is Nothing Then
+                fs.Close()
+            End If
+        End Try
     End Sub
 
     ''' <summary>

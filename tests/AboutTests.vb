@@ -121,6 +121,45 @@ Public Class AboutTests
     End Sub
 
     <Fact>
+    Public Sub AnUpdateSentWithoutItsLengthIsDownloadedToo()
+        Dim session As New Session()
+        Dim folder As String = NewFolder()
+        WriteUpdate(folder, "98.0.0.0")
+        WriteZip(Path.Combine(folder, "docInput.zip"), "Setup.exe")
+        Dim target As String = Path.GetTempPath() & "docInput98.0.0.0"
+        If Directory.Exists(target) Then Directory.Delete(target, True)
+        ' A server that sends its answers in chunks, with no Content-Length.
+        Dim listener As New HttpListener()
+        listener.Prefixes.Add("http://*:" & New Uri(Environment.GetEnvironmentVariable("http_proxy")).Port & "/")
+        listener.Start()
+        Dim server As New Thread(Sub()
+                                     Try
+                                         Do
+                                             Dim context As HttpListenerContext = listener.GetContext()
+                                             Dim data As Byte() = File.ReadAllBytes(Path.Combine(folder, Path.GetFileName(context.Request.Url.AbsolutePath)))
+                                             context.Response.SendChunked = True
+                                             context.Response.OutputStream.Write(data, 0, data.Length)
+                                             context.Response.Close()
+                                         Loop
+                                     Catch ex As HttpListenerException
+                                     End Try
+                                 End Sub) With {.IsBackground = True}
+        server.Start()
+        Try
+            Using dialogs As New Dialogs()
+                dialogs.Answer(DialogResult.OK)
+                session.Callback("updates")
+                Assert.DoesNotContain(dialogs.Messages, Function(message) message.StartsWith("An error has occured during download"))
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+        Assert.True(File.Exists(Path.Combine(target, "Setup.exe")))
+        Directory.Delete(target, True)
+        File.Delete(target & ".zip")
+    End Sub
+
+    <Fact>
     Public Sub ExtractArchiveWritesNestedEntriesAndSkipsOnesThatLeaveTheFolder()
         Dim folder As String = NewFolder()
         Dim zipFile As String = Path.Combine(folder, "update.zip")
