@@ -8,7 +8,8 @@ Public Class TemplateTests
         Return code.Lines(1, code.CountOfLines).Split({vbCrLf}, StringSplitOptions.None)
     End Function
 
-    Private Shared Sub SetTitleAndHelp(ByVal session As Session, ByVal title As String, ByVal help As String)
+    Private Shared Sub SetTitleAndHelp(ByVal session As Session, ByVal title As String, ByVal help As String,
+                                       Optional ByVal helpTitle As String = "Q & A", Optional ByVal mandatory As String = "Fill <all>!")
         Using dialogs As New Dialogs()
             dialogs.Expect(Of editFormTitle)(Sub(form)
                                                  form.txtLedetekst.Text = title
@@ -16,9 +17,9 @@ Public Class TemplateTests
                                              End Sub)
             session.Callback("Button2")
             dialogs.Expect(Of helpText)(Sub(form)
-                                            form.txtHelpTitle.Text = "Q & A"
+                                            form.txtHelpTitle.Text = helpTitle
                                             form.txtHelpText.Text = help
-                                            form.txtMandatoryMessage.Text = "Fill <all>!"
+                                            form.txtMandatoryMessage.Text = mandatory
                                             form.cmdOK.PerformClick()
                                         End Sub)
             session.Callback("helpCmd")
@@ -84,19 +85,7 @@ Public Class TemplateTests
     <Fact>
     Public Sub QuotesAndLineBreaksInTheTextsKeepTheDialogsCodeAndThePartWhole()
         Dim session As Session = Session.ThreeFields()
-        Using dialogs As New Dialogs()
-            dialogs.Expect(Of editFormTitle)(Sub(form)
-                                                 form.txtLedetekst.Text = "The ""Shop"""
-                                                 form.cmdOK.PerformClick()
-                                             End Sub)
-            session.Callback("Button2")
-            dialogs.Expect(Of helpText)(Sub(form)
-                                            form.txtHelpTitle.Text = "Say ""hi"""
-                                            form.txtMandatoryMessage.Text = "Please fill in:" & vbLf & "the ""customer"" name"
-                                            form.cmdOK.PerformClick()
-                                        End Sub)
-            session.Callback("helpCmd")
-        End Using
+        SetTitleAndHelp(session, "The ""Shop""", "", "Say ""hi""", "Please fill in:" & vbLf & "the ""customer"" name")
         session.Callback("previewCmd")
         Dim code As String() = CodeLines(session, "mainFrm")
         Assert.Contains(" mainFrm.Caption = ""The """"Shop"""" [Unregistered version]""", code)
