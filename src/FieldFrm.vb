@@ -220,8 +220,8 @@ NotDynamicError:
 
     Private Sub fieldsDeleted(ByVal index As Integer)
         initFrm(index)
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
     End Sub
 End Class

@@ -331,9 +331,9 @@ errExit:
         cc.removeDeletedControls()
         If cc.isEmpty Then
             MsgBox("Nothing To Preview!")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
         cc = Nothing
@@ -501,9 +501,9 @@ errExit:
             scNode = Nothing
 
 
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
 
             ' The loop leaves the last slot empty: it stays as docArray's spare slot.
             If docFelts.Length > 1 Then
@@ -534,9 +534,9 @@ errExit:
         ck.removeDeletedControls()
         If ck.isEmpty Then
             MsgBox("No fields to reference!")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
         ck = Nothing
@@ -569,18 +569,18 @@ errExit:
 
         If UBound(tmpArray) < 1 Then
 
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
         Dim ack As New ControlCheck
         Dim cLen As Integer
         ack.removeDeletedControls()
         If ack.isEmpty Then
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
         ack = Nothing
@@ -702,9 +702,9 @@ errExit:
         ck.removeDeletedControls()
         If ck.isEmpty Then
             MsgBox("Nothing to edit!")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-            Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+            Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
 
 
             Exit Sub
@@ -840,9 +840,9 @@ errExit:
         Globals.ThisAddIn.helpTitle = ""
         Globals.ThisAddIn.helpText = ""
         Globals.ThisAddIn.mandatoryStr = ""
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
     End Sub
     Public Function itEnabled(ByVal control As IRibbonControl) As Boolean
 

@@ -8,7 +8,7 @@ Public Class ThisAddIn
     Public Application As Word.Application
     ''' <summary>The fields of the template; the last slot is always an empty spare.</summary>
     Public docArray() As Field
-    Public rebb As Ribbon
+    Public myRibbon As Ribbon
     Public helpText As String = ""
     Public helpTitle As String = ""
     Public dlgTitle As String = ""
@@ -22,8 +22,8 @@ Public Class ThisAddIn
     End Sub
 
     Public Function CreateRibbonExtensibilityObject() As Microsoft.Office.Core.IRibbonExtensibility
-        rebb = New Ribbon()
-        Return rebb
+        myRibbon = New Ribbon()
+        Return myRibbon
     End Function
 End Class
 

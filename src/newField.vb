@@ -254,9 +254,9 @@ Err_Trap:
 
         ' Makes the ribbon query these controls' callbacks again so their state reflects the new
         ' field.
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
         ' OK and Cancel both restore document protection before closing.
         If documentProtectionHandling.documentIsProtected Then documentProtectionHandling.protectDocument()
 

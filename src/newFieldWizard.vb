@@ -322,9 +322,9 @@ itemError:
         ReDim Preserve Globals.ThisAddIn.docArray(UBound(Globals.ThisAddIn.docArray) + 1)
         feltet = Nothing
         ' The ribbon buttons re-query their state now that the field list has changed.
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("editCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("previewCmd")
-        Globals.ThisAddIn.rebb.ribbon.InvalidateControl("newRef")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
+        Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
         ' Protection is applied again only after the control has been inserted.
         If documentProtectionHandling.documentIsProtected Then documentProtectionHandling.protectDocument()
         Me.Close()

@@ -31,7 +31,7 @@ Friend Class Session
     ''' <summary>Calls the callback that Ribbon.xml names in that attribute of the control.</summary>
     Public Function Callback(ByVal id As String, Optional ByVal attribute As String = "onAction") As Object
         Dim control As XElement = customUI.Descendants().First(Function(c) c.@id = id)
-        Return CallByName(AddIn.rebb, control.Attribute(attribute).Value, CallType.Method, New RibbonControl(id))
+        Return CallByName(AddIn.myRibbon, control.Attribute(attribute).Value, CallType.Method, New RibbonControl(id))
     End Function
 
     Public ReadOnly Property Doc As Word.Document
