@@ -347,8 +347,8 @@ errExit:
 
 
     Public Sub helpCmd_Click(ByVal control As IRibbonControl)
-        Dim rnrf As New helpText
-        rnrf.ShowDialog()
+        Dim helpForm As New helpText
+        helpForm.ShowDialog()
 
     End Sub
     Public Sub newCmd_Click(ByVal control As IRibbonControl)
@@ -421,8 +421,8 @@ errExit:
 
 
     Public Sub titleCmd_Click(ByVal control As IRibbonControl)
-        Dim rnrf As New editFormTitle(Globals.ThisAddIn.dlgTitle)
-        rnrf.ShowDialog()
+        Dim titleForm As New editFormTitle(Globals.ThisAddIn.dlgTitle)
+        titleForm.ShowDialog()
     End Sub
 
     Public Sub testClick(ByVal control As IRibbonControl)
@@ -574,16 +574,16 @@ errExit:
             Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
-        Dim ack As New ControlCheck
+        Dim ck As New ControlCheck
         Dim cLen As Integer
-        ack.removeDeletedControls()
-        If ack.isEmpty Then
+        ck.removeDeletedControls()
+        If ck.isEmpty Then
             Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("editCmd")
             Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("previewCmd")
             Globals.ThisAddIn.myRibbon.ribbon.InvalidateControl("newRef")
             Exit Sub
         End If
-        ack = Nothing
+        ck = Nothing
 
 
         Call buildBox(tmpArray)
@@ -710,8 +710,8 @@ errExit:
             Exit Sub
         End If
         ck = Nothing
-        Dim rnrf As New FieldFrm()
-        rnrf.ShowDialog()
+        Dim fieldForm As New FieldFrm()
+        fieldForm.ShowDialog()
 
 
     End Sub

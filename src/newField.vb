@@ -115,7 +115,7 @@ Err_Trap:
         Dim bM As Field
         Dim i, p, currentPlacesCount, appender, len1 As Integer
         Dim selectedLanguage, oppdatertStreng, dlt As String
-        Dim HODLTEN As CultureInfo
+        Dim cInfo As CultureInfo
         Dim D_Latest() As String
         Dim oldie As String
         Dim nn As Integer
@@ -221,9 +221,9 @@ Err_Trap:
                     s = s.Insert(pos, "y")
                     customDate.Text = s
                 End If
-                HODLTEN = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), System.Globalization.NumberStyles.HexNumber))
+                cInfo = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), System.Globalization.NumberStyles.HexNumber))
 
-                .ParentContentControl.DateDisplayLocale = HODLTEN.LCID
+                .ParentContentControl.DateDisplayLocale = cInfo.LCID
                 ' Tag keeps the language list index so the chosen language can be found again.
                 .ParentContentControl.Tag = cmdDateLanguage.SelectedIndex
                 .ParentContentControl.DateDisplayFormat = customDate.Text

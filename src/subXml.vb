@@ -120,14 +120,14 @@ Module subXml
 
         ' The Relationship element carries the relationships namespace explicitly, so it matches
         ' its sibling elements.
-        Dim RelationshipEarmark = "<Relationship Id=" & Chr(34) & "customUIr1" & Chr(34) & " Type=" & Chr(34) & "http://schemas.microsoft.com/office/2006/relationships/ui/extensibility" & Chr(34) & " xmlns=" & Chr(34) & "http://schemas.openxmlformats.org/package/2006/relationships" & Chr(34) & " Target=" & Chr(34) & "/customUI/customUI.xml" & Chr(34) & " />"
+        Dim relCustomUI = "<Relationship Id=" & Chr(34) & "customUIr1" & Chr(34) & " Type=" & Chr(34) & "http://schemas.microsoft.com/office/2006/relationships/ui/extensibility" & Chr(34) & " xmlns=" & Chr(34) & "http://schemas.openxmlformats.org/package/2006/relationships" & Chr(34) & " Target=" & Chr(34) & "/customUI/customUI.xml" & Chr(34) & " />"
 
         ' The relationship goes into the first child of the first pkg:part's xmlData, so this
         ' relies on the package order.
         Dim relLocation As XmlNode = docXml.SelectSingleNode("/pkg:package[1]/pkg:part[1]/pkg:xmlData", nsManager)
         Dim target As XmlNode = relLocation.FirstChild
 
-        myFragment.InnerXml = RelationshipEarmark
+        myFragment.InnerXml = relCustomUI
         target.AppendChild(myFragment)
 
         range = Globals.ThisAddIn.Application.ActiveDocument.Content
