@@ -94,12 +94,12 @@ NotDynamicError:
         'Change index number of selected item with next upper item
         If fieldList.SelectedIndex <= 0 Then
         Else
-            Dim tempstr As Field
+            Dim tmpField As Field
             ' Swaps the entry with the one above it, then reselects it at its new position. For
             ' example, a field selected at 3 moves to 2.
-            tempstr = Globals.ThisAddIn.docArray(selectedIndex - 1)
+            tmpField = Globals.ThisAddIn.docArray(selectedIndex - 1)
             Globals.ThisAddIn.docArray(selectedIndex - 1) = Globals.ThisAddIn.docArray(selectedIndex)
-            Globals.ThisAddIn.docArray(selectedIndex) = tempstr
+            Globals.ThisAddIn.docArray(selectedIndex) = tmpField
             initFrm(fieldList.SelectedIndex - 1)
         End If
 
@@ -108,10 +108,10 @@ NotDynamicError:
     Private Sub downCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles downCmd.Click
         'Change index number of selected item with next lower item
         If fieldList.SelectedIndex >= 0 And fieldList.SelectedIndex < fieldList.Items.Count - 1 Then
-            Dim tempstr As Field
-            tempstr = Globals.ThisAddIn.docArray(selectedIndex + 1)
+            Dim tmpField As Field
+            tmpField = Globals.ThisAddIn.docArray(selectedIndex + 1)
             Globals.ThisAddIn.docArray(selectedIndex + 1) = Globals.ThisAddIn.docArray(selectedIndex)
-            Globals.ThisAddIn.docArray(selectedIndex) = tempstr
+            Globals.ThisAddIn.docArray(selectedIndex) = tmpField
             initFrm(fieldList.SelectedIndex + 1)
         End If
     End Sub

@@ -76,11 +76,11 @@ Partial Public Class editDateField
 
         'Sets the date-text
         If Not cCtrl Is Nothing Then
-            Dim lcid As CultureInfo = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), Globalization.NumberStyles.HexNumber))
+            Dim cultInfo As CultureInfo = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), Globalization.NumberStyles.HexNumber))
 
             cCtrl.DateDisplayFormat = customDate.Text
             cCtrl.Title = txtLedetekst.Text
-            cCtrl.DateDisplayLocale = lcid.LCID
+            cCtrl.DateDisplayLocale = cultInfo.LCID
             ' Tag stores the position in landArr, not the LCID, so reading it back depends on
             ' getLocales returning the same order.
             cCtrl.Tag = cmdDateLanguage.SelectedIndex
@@ -111,16 +111,16 @@ Partial Public Class editDateField
     End Sub
 
     Private Sub cmdDateLanguage_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDateLanguage.SelectedIndexChanged
-        Dim lcid As CultureInfo = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), Globalization.NumberStyles.HexNumber))
+        Dim cultInfo As CultureInfo = CultureInfo.GetCultureInfo(Int32.Parse(landArr(cmdDateLanguage.SelectedIndex), Globalization.NumberStyles.HexNumber))
         ' Day and month are both 1, so the sample date is the same whichever order the string is
         ' read in.
-        Dim dateAsString As Date = "01/01/2010"
+        Dim sampleDate As Date = "01/01/2010"
 
         listFormats.Items.Clear()
-        fArr = GetLocalAPIS.getFormats(lcid.LCID)
+        fArr = GetLocalAPIS.getFormats(cultInfo.LCID)
         For i = 0 To UBound(fArr) - 1
             ' Items show sample dates, while fArr holds the patterns at matching indexes.
-            listFormats.Items.Add(dateAsString.ToString(fArr(i), lcid))
+            listFormats.Items.Add(sampleDate.ToString(fArr(i), cultInfo))
         Next
         listFormats.SelectedIndex = 0
 

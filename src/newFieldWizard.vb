@@ -375,13 +375,13 @@ itemError:
         AcceptButton = cmdNext
     End Sub
 
-    Private Sub customDate_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDateFormat.KeyPress
+    Private Sub txtDateFormat_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDateFormat.KeyPress
         ' Year and day letters are lowered to y and d, the .NET custom date specifiers for year
         ' and day. M is left as typed, since uppercase M means month.
         If (e.KeyChar = "Y") Then e.KeyChar = "y" Else If (e.KeyChar = "D") Then e.KeyChar = "d"
     End Sub
 
-    Private Sub customDate_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtDateFormat.KeyUp
+    Private Sub txtDateFormat_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtDateFormat.KeyUp
     End Sub
 
     Private Sub listFormats_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles listFormats.SelectedIndexChanged
