@@ -82,9 +82,9 @@ Public Class Ribbon
                 tmpLabelHeight = vbp.VBComponents.Item("mainFrm").Designer.Controls("tf" & i - 1).Top + vbp.VBComponents.Item("mainFrm").Designer.Controls("tf" & i - 1).Height + 4
             End If
 
-            vbp.VBComponents.Item("mainFrm").Designer.Controls.Add(tmp, "tf" & CStr(i), True)
+            vbp.VBComponents.Item("mainFrm").Designer.Controls.Add(tmp, "tf" & i, True)
 
-            vbp.VBComponents.Item("mainFrm").Designer.Controls.Add("Forms.Label.1", "label" & CStr(i), True)
+            vbp.VBComponents.Item("mainFrm").Designer.Controls.Add("Forms.Label.1", "label" & i, True)
 
 
             'fixing dynamic sizing of controls
@@ -133,13 +133,13 @@ Public Class Ribbon
                     .Text = feltArray(i).defaultText
                 End If
             End With
-            With vbp.VBComponents.Item("mainFrm").Designer.Controls("label" & CStr(i))
+            With vbp.VBComponents.Item("mainFrm").Designer.Controls("label" & i)
                 .Top = tmpLabelHeight
                 .Left = 6
                 .Caption = feltArray(i).caption & ":"
                 .Width = 246
                 .Height = 12
-                .Font.Bold = CBool(feltArray(i).oblig)
+                .Font.Bold = feltArray(i).oblig
             End With
 
             If feltArray(i).lines > 1 Then
@@ -284,7 +284,7 @@ Public Class Ribbon
                 .Title = "Save docInput template as..."
             End With
             If saveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName.ToString(), WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
+                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName, WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
                 subXml.writeToXML()
 
                 On Error Resume Next
@@ -383,7 +383,7 @@ errExit:
                 .Title = "Save docInput template as..."
             End With
             If saveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName.ToString(), WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
+                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName, WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
                 subXml.writeToXML()
 
                 On Error Resume Next
@@ -654,7 +654,7 @@ errExit:
                 End If
 
                 ReDim tmpArray(0)
-                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName.ToString(), WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
+                Globals.ThisAddIn.Application.ActiveDocument.SaveAs(saveDialog.FileName, WdSaveFormat.wdFormatXMLTemplateMacroEnabled)
             End If
             saveDialog.Dispose()
             saveDialog = Nothing
@@ -678,7 +678,7 @@ errExit:
             If openFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 filNavn = openFileDialog.FileName
                 Try
-                    Globals.ThisAddIn.Application.Documents.Open(openFileDialog.FileName.ToString())
+                    Globals.ThisAddIn.Application.Documents.Open(openFileDialog.FileName)
                 Catch ex As Exception
                     ' Nothing was opened: the active document is another one, so choose again.
                     MsgBox(ex.Message)
@@ -965,11 +965,11 @@ errExit:
         ReDim tmpLines(5)
 
         For i = 0 To UBound(mLines) - 1
-            tmpLines(0) = "Private Sub tf" & CStr(mLines(i)) & "_Enter()" & vbCr
+            tmpLines(0) = "Private Sub tf" & mLines(i) & "_Enter()" & vbCr
             tmpLines(1) = "cmdOK.Default = False" & vbCr
             tmpLines(2) = "End Sub" & vbCr
 
-            tmpLines(3) = "Private Sub tf" & CStr(mLines(i)) & "_Exit(ByVal Cancel As MSForms.ReturnBoolean)" & vbCr
+            tmpLines(3) = "Private Sub tf" & mLines(i) & "_Exit(ByVal Cancel As MSForms.ReturnBoolean)" & vbCr
             tmpLines(4) = "cmdOK.Default = True" & vbCr
             tmpLines(5) = "End Sub" & vbCr
 

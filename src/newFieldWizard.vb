@@ -47,7 +47,7 @@ Public Class newFieldWizard
         Dim defaultIndex As Integer = 0
         ' Items in the language list default to the selection's language; if no entry matches, the
         ' first entry stays selected.
-        Dim defLcid As Integer = CInt(Globals.ThisAddIn.Application.ActiveWindow.Selection.LanguageID)
+        Dim defLcid As Integer = Globals.ThisAddIn.Application.ActiveWindow.Selection.LanguageID
         Dim k As Integer
         landArr = getLocalAPIS.getLocales()
         ' Combo item k is built from landArr(k), and later handlers index landArr by the combo's
@@ -292,7 +292,7 @@ itemError:
                 Dim info As System.Globalization.CultureInfo = System.Globalization.CultureInfo.GetCultureInfo(Integer.Parse(landArr(cmdDateLanguage.SelectedIndex), System.Globalization.NumberStyles.HexNumber))
                 .ParentContentControl.DateDisplayLocale = info.LCID
                 ' The Tag holds the language combo index, which is tied to the order of landArr.
-                .ParentContentControl.Tag = cmdDateLanguage.SelectedIndex.ToString
+                .ParentContentControl.Tag = cmdDateLanguage.SelectedIndex
                 .ParentContentControl.DateDisplayFormat = txtDateFormat.Text
                 Globals.ThisAddIn.dateFrmExist = True
                 Globals.ThisAddIn.currentLangDate = listFormats.Text
