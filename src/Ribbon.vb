@@ -735,9 +735,7 @@ errExit:
 
             If My.Application.Info.Version.CompareTo(newVers) < 0 Then
                 Dim tmpStr As String = Path.GetTempPath & "docInput" & cVersion
-                Dim Button As Integer
-                Button = MsgBox("A new version of .docInput is available, download now?", vbOKCancel)
-                If Button = 1 Then
+                If MsgBox("A new version of .docInput is available, download now?", vbOKCancel) = MsgBoxResult.Ok Then
                     Try
                         Dim downloadLink As String = "http://www.wordforms.example/" & getXMLElementFromString("url", xmlString)
 

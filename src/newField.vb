@@ -147,8 +147,8 @@ Err_Trap:
             ReDim sArray(0)
             s = String.Join(vbCrLf, txtDropItems.Lines)
 
-            Do While InStr(s, Chr(13))
-                p = InStr(s, Chr(13))
+            Do While InStr(s, vbCr)
+                p = InStr(s, vbCr)
                 sArray(UBound(sArray)) = Microsoft.VisualBasic.Left(s, p - 1)
                 ' Skips the carriage return and the line feed after it, since the lines
                 ' are joined with CRLF. For "a" CR LF "b", p is 2, Left gives
@@ -500,7 +500,7 @@ Err_Trap:
     Private Sub txtDefault_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDefault.KeyPress
         ' Index 0 is the one-line height, so Enter is swallowed there to keep the default text on
         ' one line.
-        If e.KeyChar = Chr(13) AndAlso cmbLinjer.SelectedIndex = 0 Then
+        If e.KeyChar = vbCr AndAlso cmbLinjer.SelectedIndex = 0 Then
             e.Handled = True
         End If
     End Sub

@@ -57,9 +57,7 @@ Public Class updateForm
 
             Do
                 If cancel = True Then
-                    Dim x As Integer
-                    x = MsgBox("Are you sure you want to cancel the update?", MsgBoxStyle.YesNo)
-                    If x = 6 Then
+                    If MsgBox("Are you sure you want to cancel the update?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         DownloadRequest.Abort()
                         RaiseEvent DownloadCancelled()
                         Return False
