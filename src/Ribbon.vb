@@ -561,7 +561,6 @@ errExit:
         Dim initCodeModule As CodeModule
         Dim linePos As Long
         Dim eventLine As String
-        Dim vbLine As String
         Dim tmpLines(2) As String
         Dim vbLines(3) As String
 
@@ -612,7 +611,6 @@ errExit:
 
             With initCodeModule
                 For x = 1 To .CountOfLines
-                    vbLine = initCodeModule.Lines(x, 1)
                     If initCodeModule.Lines(x, 1) = "Private Sub cmdOK_Click()" Then
                         .DeleteLines(x, 3)
                         Exit For
@@ -798,7 +796,6 @@ errExit:
         Dim stringReader = New StringReader(xmlString)
         Dim Reader As XmlTextReader = New XmlTextReader(stringReader)
         Reader.XmlResolver = Nothing
-        Dim nodeName As String = ""
         Do While (Reader.Read())
             Select Case Reader.NodeType
                 Case XmlNodeType.Element
@@ -897,13 +894,10 @@ errExit:
 
     Private Sub generateCode(ByVal mLines() As Integer, ByRef prosjekt As VBProject)
         Dim docCode As CodeModule
-        Dim tmpString, tmpStr, Linje As String
-        Dim tmpArray() As Field
+        Dim tmpString, Linje As String
         Dim linePos As Long
         Dim tmpLines(11) As String
         Dim dateLines(0) As Integer
-
-        tmpArray = Globals.ThisAddIn.docArray
 
         Dim totalLines As Integer
         For a = 0 To UBound(Globals.ThisAddIn.docArray) - 1
@@ -922,11 +916,9 @@ errExit:
             tmpString = "394.0"
         End If
 
-        tmpStr = "cmdOK.top + 48"
-
         tmpLines(0) = "Public mandatoryStr as String"
         tmpLines(1) = "Sub Userform_Initialize()"
-        tmpLines(2) = " mainFrm.Height = " & tmpStr
+        tmpLines(2) = " mainFrm.Height = cmdOK.top + 48"
         tmpLines(3) = " mainFrm.Width = " & tmpString
         If My.Settings.Demo = True Then
             tmpLines(4) = " mainFrm.Caption = """ & Replace(Globals.ThisAddIn.dlgTitle, """", """""") & " [Unregistered version]"""
@@ -959,7 +951,6 @@ errExit:
             Next
         End With
 
-        tmpArray = Globals.ThisAddIn.docArray
         ReDim tmpLines(5)
 
         For i = 0 To UBound(mLines) - 1

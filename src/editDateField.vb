@@ -70,8 +70,7 @@ Partial Public Class editDateField
         If InStr(customDate.Text, "yyy") And (Not InStr(customDate.Text, "yyyy")) Then
             Dim strTest As String = customDate.Text
             Dim yToReplace As Integer = strTest.IndexOf("y")
-            Dim strTest2 As String = strTest.Insert(yToReplace, "y")
-            customDate.Text = strTest2
+            customDate.Text = strTest.Insert(yToReplace, "y")
         End If
 
         'Sets the date-text

@@ -113,13 +113,10 @@ Err_Trap:
         End If
         'vi tar en bokmerketype..
         Dim bM As Field
-        Dim i, p, currentPlacesCount, appender, len1 As Integer
-        Dim selectedLanguage, oppdatertStreng, dlt As String
+        Dim p As Integer
         Dim cInfo As CultureInfo
-        Dim D_Latest() As String
         Dim oldie As String
         Dim nn As Integer
-        Dim a, b, currentItem, currentLength, g1 As Integer
 
 
         bM = New Field()
@@ -189,7 +186,6 @@ Err_Trap:
             ' Inside an existing content control, the cursor steps one character right so the new
             ' control is not nested. Otherwise a non-empty selection is deleted and the new
             ' control takes its place.
-            appender = Len(.Range.Text)
             If .ParentContentControl IsNot Nothing Then
                 .MoveRight(Word.WdUnits.wdCharacter, 1)
             ElseIf Len(.Range.Text) Then

@@ -34,8 +34,7 @@ Public Class newFieldWizard
         cmbLinjer.SelectedIndex = 0
         initFormats()
         ' Ten numbered lines let the preview show how many lines fit at the chosen height.
-        Dim txt As String = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4" & vbCrLf & "5" & vbCrLf & "6" & vbCrLf & "7" & vbCrLf & "8" & vbCrLf & "9" & vbCrLf & "10"
-        txtPreviewHeight.Text = txt
+        txtPreviewHeight.Text = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4" & vbCrLf & "5" & vbCrLf & "6" & vbCrLf & "7" & vbCrLf & "8" & vbCrLf & "9" & vbCrLf & "10"
         Me.TopMost = True
         txtLedetekst.Focus()
     End Sub
@@ -135,8 +134,7 @@ itemError:
     End Sub
 
     Private Sub txtDefault_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDefault.KeyPress
-        Dim keyChar As Char = e.KeyChar
-        If keyChar = vbCr Then
+        If e.KeyChar = vbCr Then
             ' Index 0 means one line, so Enter is swallowed to keep the pre-filled text on a
             ' single line.
             If cmbLinjer.SelectedIndex = 0 Then
@@ -260,12 +258,8 @@ itemError:
         End With
         Globals.ThisAddIn.docArray(UBound(Globals.ThisAddIn.docArray)) = feltet
 
-        Dim u As Integer
-
         '** default felt erstatta med content control ** '
         With Globals.ThisAddIn.Application.ActiveWindow.Selection
-            u = Len(.Range.Text)
-
             ' When the cursor is inside an existing content control, it is moved one character
             ' right before the new control is added.
             If .ParentContentControl IsNot Nothing Then

@@ -8,13 +8,12 @@ Module subXml
     ''' </summary>
     Sub writeToXML()
 
-        Dim tempX As Integer = 0
         Dim myFields As Field() = Globals.ThisAddIn.docArray
         Dim myXMLStr As String = "<docInput xmlns=" & Chr(34) & "docSpace" & Chr(34) & ">" & vbNewLine
 
         ' The range ends at UBound(myFields) - 1. For an array with indices 0 to 4, entries 0 to 3
         ' are written.
-        For i As Integer = tempX To UBound(myFields) - 1
+        For i As Integer = 0 To UBound(myFields) - 1
             ' Only caption and defaultText go through replaceIllegalXML. The other field values
             ' are concatenated as they are.
             myXMLStr = myXMLStr & "<felt>" & vbNewLine _
@@ -36,9 +35,7 @@ Module subXml
             If Globals.ThisAddIn.Application.ActiveDocument.CustomXMLParts.SelectByNamespace("docSpace").Count <> 0 Then
                 Globals.ThisAddIn.Application.ActiveDocument.CustomXMLParts.SelectByNamespace("docSpace").Item(1).Delete()
             End If
-            Dim customXMLp1 As Microsoft.Office.Core.CustomXMLPart
-
-            customXMLp1 = Globals.ThisAddIn.Application.ActiveDocument.CustomXMLParts.Add(myXMLStr)
+            Globals.ThisAddIn.Application.ActiveDocument.CustomXMLParts.Add(myXMLStr)
 
         End If
 

@@ -9,7 +9,6 @@ Module zip
     ''' </summary>
     Public Sub ExtractArchive(ByVal zipFilename As String, ByVal ExtractDir As String)
         Dim fs As FileStream = Nothing
-        Dim nLength As Integer = 1
         Dim entry As ZipEntry
         Dim s As ZipInputStream = _
             New ZipInputStream(New System.IO.FileStream(zipFilename, IO.FileMode.Open, IO.FileAccess.Read))
@@ -45,11 +44,7 @@ Module zip
 
                 ' A failure reading the next entry is raised to the caller. Files already written
                 ' stay in place.
-                Try
-                    entry = s.GetNextEntry
-                Catch ex As Exception
-                    Throw
-                End Try
+                entry = s.GetNextEntry
             Loop
         Finally
             If Not s Is Nothing Then
