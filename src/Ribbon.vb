@@ -666,7 +666,6 @@ errExit:
     End Sub
 
     Public Sub openCmd_Click(ByVal control As IRibbonControl)
-        Dim filNavn As String
         Dim openFileDialog As New System.Windows.Forms.OpenFileDialog()
         Do
             With openFileDialog
@@ -674,7 +673,6 @@ errExit:
                 .Filter = ".docInput Word 2007 Template (*.dotm)|*.dotm"
             End With
             If openFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                filNavn = openFileDialog.FileName
                 Try
                     Globals.ThisAddIn.Application.Documents.Open(openFileDialog.FileName)
                 Catch ex As Exception

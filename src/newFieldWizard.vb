@@ -42,7 +42,6 @@ Public Class newFieldWizard
 
     Private Sub initFormats()
         Dim info As System.Globalization.CultureInfo = Nothing
-        Dim i As Integer = 0
         Dim defaultIndex As Integer = 0
         ' Items in the language list default to the selection's language; if no entry matches, the
         ' first entry stays selected.
@@ -91,7 +90,6 @@ Public Class newFieldWizard
     ''' </summary>
     Sub ArrayRemoveItem(Of T)(ByRef ItemArray As T(), ByVal ItemElement As Integer)
 
-        Dim i As Long
         Dim x As Long
 
         If Not IsArray(ItemArray) Then
